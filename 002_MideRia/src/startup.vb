@@ -1,0 +1,4 @@
+Partial Public Class startup
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,12 @@
+using System.Globalization;
+
+namespace CalbeZo
+{
+    /// <summary>
+    /// Internal, so only code within this same assembly can reference or create it.
+    /// </summary>
+    internal class clsproperty
+    {
+        System.Globalization.CultureInfo cinfo;
+    }
+}
