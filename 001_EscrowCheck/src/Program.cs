@@ -33,10 +33,10 @@ namespace EscrowCheck
             try
             {
                 RegistryKey rsBuild;
-                rsBuild = Registry.LocalMachine.OpenSubKey(@"Software\Quantum Tech, Inc.\RBSServer\Settings", true);
+                rsBuild = Registry.LocalMachine.OpenSubKey(@"Software\FennoVik, Inc.\LANREROServer\Settings", true);
                 if (rsBuild == null)
                 {
-                    rsBuild = Registry.LocalMachine.OpenSubKey(@"Software\Wow6432Node\Quantum Tech, Inc.\RBSServer\Settings", true);
+                    rsBuild = Registry.LocalMachine.OpenSubKey(@"Software\Wow6432Node\FennoVik, Inc.\LANREROServer\Settings", true);
                 }
                 if (rsBuild != null)
                 {

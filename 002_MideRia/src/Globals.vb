@@ -11,6 +11,7 @@ Module Globals
         'Returns Filename without Path (i.e., given C:\Folder\File.txt, returns File.txt)
         Dim i As Integer
         Dim nStart As Integer
+        sIn = Replace(sIn, "/", "\") ' Mono on Linux gives "/" paths
         i = 1
         ' Stops when InStr returns 0; nStart ends one past the last backslash, e.g.
         ' "C:\Folder\File.txt" gives 11.

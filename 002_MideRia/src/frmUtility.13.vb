@@ -5,7 +5,7 @@ Imports System.IO
 Imports System.Drawing.Drawing2D
 Imports System.Runtime.InteropServices
 Imports Microsoft.Win32
-Imports Interop.XceedZipLib
+Imports XceedZipLib
 
 Partial Public Class frmUtility
 	Inherits System.Windows.Forms.Form

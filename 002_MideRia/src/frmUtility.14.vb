@@ -40,6 +40,7 @@ Partial Public Class frmUtility
         On Error Resume Next
 
         Dim i As Integer = 1, j As Integer
+        sIn = Replace(sIn, "/", "\") ' Mono on Linux gives "/" paths
 
         Do While i <> 0
             i = InStr(i, sIn, "\")

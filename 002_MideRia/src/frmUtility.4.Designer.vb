@@ -325,7 +325,6 @@ Partial Class frmUtility
         Me.btnApply = New System.Windows.Forms.Button
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.OleDbConnection1 = New System.Data.OleDb.OleDbConnection()
         Me.fldrbrowse = New System.Windows.Forms.FolderBrowserDialog
         Me.Ofd = New System.Windows.Forms.OpenFileDialog()
         Me.tip2 = New System.Windows.Forms.ToolTip(Me.components)

@@ -9,34 +9,6 @@ Partial Public Class frmUtility
 
 #Region "Dims"
 
-    Public Const REG_UTILITY As String = "Software\Example Software\RBSServer\Utility"
-    Public Const REG_SETTINGS As String = "Software\Example Software\RBSServer\Settings"
-    Public Const REG_INSTALL As String = "Software\Example Software\Install"
-
-    'Begin code for Carrick Encryption
-    'Added 2/03/2002 for Encryption method expansion
-    Const DataKey As String = "CHANGEME" 'Key for the DES (Default DES Key) must be 8 characters
-
-#Region "Carrick Encryption Declare Section"
-
-    '   Purpose: Declares
-    '   Inputs:  Various Carrick ENCRYPTION/DECRYPTION functions/procedures
-    '   Outputs: functions/procedures
-
-    '32-bit DLL API Calls Used
-    'KeySpace creation and initialization
-    Public Declare Function CARRCREATEKEYSPACE Lib "cardes32.DLL" () As Integer
-    Public Declare Function CARRINITIALIZEKEYSPACE Lib "cardes32.DLL" (ByVal carrickHandle As Integer, ByVal theKey As String, ByVal keyLen As Integer) As Integer
-
-    'Decrypt
-    Public Declare Function CARRDECRYPT Lib "cardes32.DLL" (ByVal carrickHandle As Integer, ByVal inputBuffer As String, ByVal outputBuffer As String, ByVal numberOfBlocks As Long) As Integer
-
-    'Cleanup
-    Public Declare Sub CARRCLEARKEYSPACE Lib "cardes32.DLL" (ByVal carrickHandle As Integer)
-    Public Declare Function CARRDESTROYKEYSPACE Lib "cardes32.DLL" (ByVal carrickHandle As Integer) As Long
-
-#End Region 'End Carrick Encryption Declare Section
-
 #Region "Windows Form Designer generated code "
 #End Region
 #End Region

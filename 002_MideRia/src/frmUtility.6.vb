@@ -7,8 +7,6 @@ Imports Microsoft.Win32
 Partial Public Class frmUtility
 	Inherits System.Windows.Forms.Form
 
-    Public Const REG_UTILITY As String = "Software\Quantum Tech, Inc.\LANREROServer\Utility"
-
     ''' <summary>
     ''' Edits the current, first row of Preferences and returns True only when every step succeeds.
     ''' On any error the message is shown, the connection is closed and the result stays False.
@@ -455,6 +453,7 @@ CodeErr:
         Dim l As Integer
         Dim lpos As Integer
 
+        spath = Replace(spath, "/", "\") ' Mono on Linux gives "/" paths
         lpos = InStr(spath, "\")
         l = 0
         Do While lpos

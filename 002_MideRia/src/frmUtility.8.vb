@@ -25,7 +25,7 @@ Partial Public Class frmUtility
         ' default.
         strCompression = """True"""
 
-        Dim RegPath2 As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Example Vendor\Remote Backup\Settings"
+        Dim RegPath2 As String = "HKEY_LOCAL_MACHINE\SOFTWARE\FennoVik, Inc.\Remote Backup\Settings"
 
         strxmlPath = INIRead(gRBackupReg, RegPath2, "VerifyEach", "True")
         If strxmlPath <> "" Then

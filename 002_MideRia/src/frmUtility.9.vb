@@ -37,7 +37,7 @@ Partial Public Class frmUtility
                 ' A PatchThreshold of "0" together with a PatchNumber selects the count-based
                 ' threshold in NumericUpDown3. Any other non-null PatchThreshold is shown as text
                 ' in cmbThresholdSize instead. Only one of the two controls is left enabled.
-                If Not IsDBNull(rs.Fields("PatchNumber").Value) And rs.Fields("PatchThreshold").Value = "0" Then
+                If Not IsDBNull(rs.Fields("PatchNumber").Value) AndAlso Not IsDBNull(rs.Fields("PatchThreshold").Value) AndAlso rs.Fields("PatchThreshold").Value = "0" Then
                     chkThresholdValue.Enabled = True
                     chkThresholdValue.Checked = True
                     cmbThresholdSize.Enabled = False

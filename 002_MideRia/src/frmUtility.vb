@@ -251,7 +251,6 @@ Partial Public Class frmUtility
     Friend WithEvents btnApply As System.Windows.Forms.Button
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
-    Friend WithEvents OleDbConnection1 As System.Data.OleDb.OleDbConnection
     Friend WithEvents fldrbrowse As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents tab2 As System.Windows.Forms.TabControl
     Friend WithEvents SchedulerTab As System.Windows.Forms.TabPage

@@ -3,7 +3,7 @@ Option Explicit On
 Imports Microsoft.Win32
 Public Class frmpackages
     Inherits System.Windows.Forms.Form
-    Public Const REG_UTILITY As String = "Software\FennoVik, Inc.\RBSServer\Utility"
+    Public Const REG_UTILITY As String = frmUtility.REG_UTILITY
 	
 	Private Sub frmpackages_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		On Error Resume Next

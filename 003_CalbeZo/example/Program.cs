@@ -1,0 +1,14 @@
+using System;
+
+namespace CalbeZoExample
+{
+    // The library's example (C1): a caller creates GarleVik.GarleVikClass.
+    public static class Program
+    {
+        public static void Main()
+        {
+            var garleVik = new GarleVik.GarleVikClass();
+            Console.WriteLine("Created " + garleVik.GetType().FullName);
+        }
+    }
+}
