@@ -172,19 +172,20 @@ Partial Public Class frmUtility
         F1Help.SetHelpString(Me.VirtualExclusionsList, virtual_folder_readme)
 
         ' Assigning each index sets the tab order explicitly, with ChangeTextTab ahead of
-        ' LocksTab. Removing tabs below depends on these pages being present first.
-        Tab1.TabPages.Item(0) = BasicTab
-        Tab1.TabPages.Item(1) = BackupSetsTab
-        Tab1.TabPages.Item(2) = ChangeTextTab
-        Tab1.TabPages.Item(3) = LocksTab
-        Tab1.TabPages.Item(4) = ChangeDispTab
-        Tab1.TabPages.Item(5) = BackupSettingsTab
-        Tab1.TabPages.Item(6) = AdvancedTab
+        ' LocksTab. Removing tabs below depends on these pages being present first. (Under Mono,
+        ' setting TabPages.Item to a page already there throws, so the pages are reordered.)
+        Tab1.Controls.SetChildIndex(BasicTab, 0)
+        Tab1.Controls.SetChildIndex(BackupSetsTab, 1)
+        Tab1.Controls.SetChildIndex(ChangeTextTab, 2)
+        Tab1.Controls.SetChildIndex(LocksTab, 3)
+        Tab1.Controls.SetChildIndex(ChangeDispTab, 4)
+        Tab1.Controls.SetChildIndex(BackupSettingsTab, 5)
+        Tab1.Controls.SetChildIndex(AdvancedTab, 6)
 
-        tab2.TabPages.Item(0) = SchedulerTab
-        tab2.TabPages.Item(1) = AutoTab
-        tab2.TabPages.Item(2) = PurgeTab
-        tab2.TabPages.Item(3) = ExcludesTab
+        tab2.Controls.SetChildIndex(SchedulerTab, 0)
+        tab2.Controls.SetChildIndex(AutoTab, 1)
+        tab2.Controls.SetChildIndex(PurgeTab, 2)
+        tab2.Controls.SetChildIndex(ExcludesTab, 3)
 
         ' DBLoaded is reset on every load of the form.
         DBLoaded = False
