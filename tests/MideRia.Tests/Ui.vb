@@ -27,24 +27,28 @@ Public Module Ui
     End Sub
 
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
-        For Each fm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If fm.GetType().Name = "MessageBoxForm" Then
-                Dim text = fm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(fm)
-                Messages.Add(fm.Text & "|" & text)
-                Dim answer = If(Answers.Count > 0, Answers.Dequeue(), "")
-                Dim buttons = fm.Controls.OfType(Of Button)().ToList()
-                Dim b = buttons.FirstOrDefault(Function(x) x.Text.Replace("&", "") = answer)
-                If b Is Nothing Then b = buttons.First()
-                b.PerformClick()
-            ElseIf fm.Modal AndAlso fm.Controls.OfType(Of TextBox)().Count = 1 AndAlso fm.GetType() Is GetType(Form) Then
-                fm.Controls.OfType(Of TextBox)().First().Text = If(Answers.Count > 0, Answers.Dequeue(), "")
-                fm.Controls.OfType(Of Button)().First(Function(x) x.Text.Replace("&", "") = "OK").PerformClick()
-            ElseIf fm.Modal AndAlso OnDialog IsNot Nothing Then
-                Dim handler = OnDialog
-                OnDialog = Nothing
-                handler(fm)
-            End If
-        Next
+        ' Only the topmost modal form takes input, as for a user.
+        Dim fm = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal)
+        If fm Is Nothing OrElse fm.Tag Is "answered" Then Exit Sub
+        If fm.GetType().Name = "MessageBoxForm" Then
+            fm.Tag = "answered"
+            Dim text = fm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(fm)
+            Messages.Add(fm.Text & "|" & text)
+            Dim answer = If(Answers.Count > 0, Answers.Dequeue(), "")
+            Dim buttons = fm.Controls.OfType(Of Button)().ToList()
+            Dim b = buttons.FirstOrDefault(Function(x) x.Text.Replace("&", "") = answer)
+            If b Is Nothing Then b = buttons.First()
+            fm.BeginInvoke(New MethodInvoker(AddressOf b.PerformClick))
+        ElseIf fm.GetType() Is GetType(Form) AndAlso fm.Controls.OfType(Of TextBox)().Count = 1 Then
+            fm.Tag = "answered"
+            Messages.Add(fm.Text & "|" & fm.Controls.OfType(Of Label)().First().Text)
+            fm.Controls.OfType(Of TextBox)().First().Text = If(Answers.Count > 0, Answers.Dequeue(), "")
+            fm.BeginInvoke(New MethodInvoker(AddressOf fm.Controls.OfType(Of Button)().First(Function(x) x.Text.Replace("&", "") = "OK").PerformClick))
+        ElseIf OnDialog IsNot Nothing Then
+            Dim handler = OnDialog
+            OnDialog = Nothing
+            fm.BeginInvoke(New MethodInvoker(Sub() handler(fm)))
+        End If
     End Sub
 
     ''' <summary>Calls a member of the program that the program itself calls (events, private routines).</summary>
