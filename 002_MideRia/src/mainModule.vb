@@ -37,12 +37,22 @@ Module mainModule
     Public Sub CheckForExistingInstance()
         On Error Resume Next
         ' The count includes this process, so more than one means another copy is running.
-        If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1 Then
+        If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length + OtherMonoCopies() > 1 Then
             MessageBox.Show("Another Instance of Customize Client Installer is already running.", "Multiple Instances Forbidden", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             System.Windows.Forms.Application.Exit()
             End
         End If
     End Sub
 
-    
+    ' Under Mono another running copy is named after the runtime (mono-sgen), not after this exe;
+    ' its command line names the exe.
+    Private Function OtherMonoCopies() As Integer
+        On Error Resume Next
+        Dim exe As String = IO.Path.GetFileName(GetType(mainModule).Assembly.Location)
+        For Each p As Process In Process.GetProcessesByName("mono-sgen")
+            If p.Id <> Process.GetCurrentProcess.Id AndAlso IO.File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains(exe) Then
+                OtherMonoCopies += 1
+            End If
+        Next
+    End Function
 End Module
