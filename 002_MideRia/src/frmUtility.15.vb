@@ -400,7 +400,7 @@ L2:
 
     Private Sub txtOverride_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtOverride.Validating
         ' Only completely empty text is rejected; text made of spaces passes.
-        If txtOverride.Text = "" Then
+        If txtOverride.Enabled And txtOverride.Text = "" Then
             MsgBox("Incorrect value entered. Value cannot be blank.", MsgBoxStyle.Information, "Validation")
             e.Cancel = True
 
@@ -426,7 +426,7 @@ L2:
     End Sub
 
     Private Sub txtSessionQuota_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtSessionQuota.Validating
-        If Not IsNumeric(txtSessionQuota.Text) Then
+        If txtSessionQuota.Enabled And Not IsNumeric(txtSessionQuota.Text) Then
             MsgBox("Incorrect value entered. Value should be Numeric.", MsgBoxStyle.Information, "Validation")
             e.Cancel = True
 
