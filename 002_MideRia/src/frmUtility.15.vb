@@ -409,8 +409,9 @@ L2:
 
     Private Sub frmUtility_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         ' The loader thread is aborted only if it is still Running when the form closes. Closing
-        ' does the same, so whichever event runs first stops it.
-        If t.ThreadState = ThreadState.Running Then
+        ' does the same, so whichever event runs first stops it. Mono raises both at once when Load
+        ' closes the dialog (account group mismatch), before the thread exists.
+        If t IsNot Nothing AndAlso t.ThreadState = ThreadState.Running Then
 
             t.Abort()
 
@@ -418,9 +419,11 @@ L2:
     End Sub
 
     Private Sub frmUtility_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        ' Closing never sets e.Cancel, so a running load does not stop the form from closing; the
-        ' thread is aborted instead.
-        If t.ThreadState = ThreadState.Running Then
+        ' A running load does not stop the form from closing; the thread is aborted instead. Mono
+        ' validates every control before Closing and passes a failure in as e.Cancel (Windows checks
+        ' only the focused control), so the close goes ahead as on Windows.
+        e.Cancel = False
+        If t IsNot Nothing AndAlso t.ThreadState = ThreadState.Running Then
             t.Abort()
         End If
     End Sub
