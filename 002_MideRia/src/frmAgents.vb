@@ -168,9 +168,9 @@ Public Class frmAgents
 
         Dim pExecFile As String
         pExecFile = frmUtility.AppendBS(Application.StartupPath) & "setup.exe"
-        ' Drops the first two characters, the drive letter and colon, so "C:\Tools\setup.exe"
+        ' Drops the drive letter and colon (none under Mono), so "C:\Tools\setup.exe"
         ' becomes "\Tools\setup.exe" and the command run after extraction is "%w\Tools\setup.exe".
-        pExecFile = (Microsoft.VisualBasic.Right$(pExecFile, Len(pExecFile) - 2))
+        pExecFile = (Microsoft.VisualBasic.Right$(pExecFile, Len(pExecFile) - InStr(pExecFile, ":")))
         pExecuteAfter = "%w" & pExecFile
         ' Appends to whatever SfxExecuteAfter already holds, and each entry ends with "|" and
         ' CRLF.
@@ -316,7 +316,7 @@ Public Class frmAgents
 
         Dim pExecFile As String
         pExecFile = frmUtility.AppendBS(Application.StartupPath) & "setup.exe"
-        pExecFile = (Microsoft.VisualBasic.Right$(pExecFile, Len(pExecFile) - 2))
+        pExecFile = (Microsoft.VisualBasic.Right$(pExecFile, Len(pExecFile) - InStr(pExecFile, ":")))
         pExecuteAfter = "%w" & pExecFile
         newXceedZip.SfxExecuteAfter = newXceedZip.SfxExecuteAfter & pExecuteAfter & "|" & vbCrLf
         newXceedZip.SfxDefaultUnzipToFolder = "%w"

@@ -107,7 +107,7 @@ Public Class frmCopy
 
         ' Rejects a destination inside the source folder, because CopyDirectory would otherwise
         ' copy into a folder it is still walking.
-        If InStr(TargetFolder, SourceFolder) > 0 _
+        If InStr(TargetFolder.Replace("/", "\"), SourceFolder.Replace("/", "\")) > 0 _
                 Or SourceFolder = TargetFolder _
                 Or TargetFolder = "" Then
             MsgBox("Invalid Copy Location. Please choose another destination folder.", _
@@ -348,8 +348,8 @@ PROC_ERR:
 
                 strDestFile = frmUtility.AppendBS(frmUtility.setdbpath) & "setup.exe"
                 ' Drops the drive letter and colon so the path can follow "%w". For example,
-                ' "C:\RB\setup.exe" becomes "\RB\setup.exe".
-                strDestFile = Strings.Right(strDestFile, Len(strDestFile) - 2)
+                ' "C:\RB\setup.exe" becomes "\RB\setup.exe"; a path with no drive (Mono) stays whole.
+                strDestFile = Strings.Right(strDestFile, Len(strDestFile) - InStr(strDestFile, ":"))
                 strHead = "%w" & strDestFile
 
                 ' isSilent is set in Load only when setup.iss exists. The text after "|" is passed
