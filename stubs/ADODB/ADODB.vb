@@ -72,6 +72,7 @@ Namespace ADODB
         Friend Shared Function FromConnectionString(cs As String, user As String, pwd As String) As Engine
             Dim ds = Regex.Match(cs, "(?:^|;)\s*Data Source\s*=\s*([^;]*)", RegexOptions.IgnoreCase)
             If ds.Success AndAlso Not Regex.IsMatch(cs, "(?:^|;)\s*(DSN|Driver)\s*=", RegexOptions.IgnoreCase) Then Return OpenFile(ds.Groups(1).Value)
+            If cs.Trim() = "" Then Throw New InvalidOperationException("Data source name not found and no default driver specified")
             If Not cs.Contains("=") Then cs = "DSN=" & cs
             If user <> "" Then cs &= ";UID=" & user
             If pwd <> "" Then cs &= ";PWD=" & pwd

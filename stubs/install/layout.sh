@@ -3,7 +3,7 @@
 # Lays out (afresh) under DIR:
 #   registry/   Mono registry (MONO_REGISTRY_PATH=DIR/registry): HKLM REG_UTILITY, REG_INSTALL and
 #               REG_SETTINGS of frmUtility.vb, written as Mono's values.xml files
-#   odbc.ini    (ODBCINI) DSN "RBSServer" -> server/rbsserver.db (SQLite ODBC driver), made from server.sql
+#   odbc.ini    (ODBCINI) DSN "RBSServer" -> server/rbsserver.db (SQLite ODBC driver "SQLite3" of odbcinst.ini), made from server.sql
 #   dist/       client distribution folder (DBPath): backup.mdb from backup.sql, rbackup.reg,
 #               rbackup.ini, clsetup.ini, rcap.ini, printcap.ini, keycap.ini, rblabel.ini, setup.iss,
 #               userlicense.txt, icons, bitmaps, helpdesk files, placeholder client programs
@@ -18,7 +18,6 @@ HERE=$(cd "$(dirname "$0")" && pwd)
 mkdir -p "$1"
 DIR=$(cd "$1" && pwd)
 DIST=$DIR/dist
-DRIVER=/usr/lib/x86_64-linux-gnu/odbc/libsqlite3odbc.so
 command -v convert >/dev/null || { echo "layout.sh: ImageMagick 'convert' is needed for the icons and bitmaps" >&2; exit 1; }
 
 rm -rf "$DIR/registry" "$DIST" "$DIR/Web" "$DIR/program" "$DIR/server" "$DIR/ftproot" "$DIR/exedir"
@@ -33,7 +32,7 @@ sed "s|@ROOT@|$root|g" "$HERE/server.sql" | sqlite3 "$DIR/server/rbsserver.db"
 cat > "$DIR/odbc.ini" <<EOF
 [RBSServer]
 Description=RBS server database (stand-in)
-Driver=$DRIVER
+Driver=SQLite3
 Database=$DIR/server/rbsserver.db
 EOF
 

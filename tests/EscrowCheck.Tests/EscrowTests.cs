@@ -80,7 +80,7 @@ public class EscrowTests
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(dir, "registry"));
         var db = Path.Combine(dir, "server.db");
         File.WriteAllText(Path.Combine(dir, "odbc.ini"),
-            "[EscrowTestDSN]\nDriver=/usr/lib/x86_64-linux-gnu/odbc/libsqlite3odbc.so\nDatabase=" + db + "\n");
+            "[EscrowTestDSN]\nDriver=SQLite3\nDatabase=" + db + "\n");
         Environment.SetEnvironmentVariable("ODBCINI", Path.Combine(dir, "odbc.ini"));
         using (var key = Registry.LocalMachine.CreateSubKey(@"Software\FennoVik, Inc.\LANREROServer\Settings"))
         {
