@@ -54,7 +54,7 @@ Public Class frmEstimator
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If Dir(txtLogoPath.Text) <> "" Then
-            Diagnostics.Process.Start("xdg-open", """" & txtLogoPath.Text & """") ' Mono 6.8 opens no document itself; quoted, its \ stays
+            Diagnostics.Process.Start("xdg-open", """" & Replace(txtLogoPath.Text, "\", "/") & """") ' Mono 6.8 opens no document itself; other programs need a Linux path
         End If
     End Sub
 

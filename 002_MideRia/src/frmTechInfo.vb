@@ -48,6 +48,7 @@ Public Class frmTechInfo
         btnSave.Enabled = False
         MsgBox("Changes saved successfully.", , "Information")
         btnUndoChanges.Enabled = False
+        rtbTechInfo.Focus() ' Mono leaves the focus on the disabled Save button
     End Sub
 
     Private Sub btnUndoChanges_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUndoChanges.Click

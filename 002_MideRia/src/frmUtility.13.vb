@@ -423,7 +423,7 @@ ErrorHandler:
 	End Sub
 	Private Sub btnSplashPreview_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnSplashPreview.Click
 		If Dir(txtSplash.Text) <> "" Then
-			System.Diagnostics.Process.Start("xdg-open", """" & txtSplash.Text & """") ' Mono 6.8 opens no document itself; quoted, its \ stays
+			System.Diagnostics.Process.Start("xdg-open", """" & Replace(txtSplash.Text, "\", "/") & """") ' Mono 6.8 opens no document itself; other programs need a Linux path
 		End If
 		btnApply.Enabled = True
 	End Sub
@@ -453,7 +453,7 @@ ErrorHandler:
 	End Sub
 	Private Sub btnAboutPreview_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnAboutPreview.Click
 		If Dir(txtAbout.Text) <> "" Then
-			System.Diagnostics.Process.Start("xdg-open", """" & txtAbout.Text & """") ' Mono 6.8 opens no document itself; quoted, its \ stays
+			System.Diagnostics.Process.Start("xdg-open", """" & Replace(txtAbout.Text, "\", "/") & """") ' Mono 6.8 opens no document itself; other programs need a Linux path
 		End If
 	End Sub
 	Private Sub btnAboutChange_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnAboutChange.Click

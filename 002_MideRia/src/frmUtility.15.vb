@@ -23,7 +23,7 @@ Partial Public Class frmUtility
                     ofile.Close()
                     ' Notepad is started and not waited for. This handler returns at once, and the
                     ' file may still be empty when Apply is pressed.
-                    Start("notepad.exe", licensefile)                           ' Open in "NotePad"
+                    Start("notepad.exe", """" & Replace(licensefile, "\", "/") & """")                           ' Open in "NotePad"
                 Else
                     ' When the user declines to create the file, the choice reverts to No. Setting
                     ' chkLicenseNo fires its own handler, which disables the Notepad button as
@@ -35,7 +35,7 @@ Partial Public Class frmUtility
             ElseIf FileLen(licensefile) = 0 Then
                 If MsgBox("The 'Supplemental Service and License Agreement' is Blank. Click OK to edit the file now.", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                     'open file to edit it. OK button was clicked
-                    Start("notepad.exe", licensefile)
+                    Start("notepad.exe", """" & Replace(licensefile, "\", "/") & """")
                 End If
             End If
         End If
@@ -63,7 +63,7 @@ Partial Public Class frmUtility
         ' The editor opens only when the licence file exists. When it is missing, nothing happens;
         ' the file is created only from the Yes check box.
         If Dir(licensefile) <> "" Then                         ' Is there a License text file saved in AppPath?
-            Start("notepad.exe", licensefile)                           ' Open in "NotePad"
+            Start("notepad.exe", """" & Replace(licensefile, "\", "/") & """")                           ' Open in "NotePad"
         End If
     End Sub
 
@@ -427,6 +427,12 @@ L2:
             t.Abort()
         End If
     End Sub
+
+    ' Mono validates every control when the form closes (Windows only the focused one); a close
+    ' during Load (Account Group Mismatch) finds boxes not filled yet, so it skips validation.
+    Public Overrides Function ValidateChildren() As Boolean
+        Return bLoading OrElse MyBase.ValidateChildren()
+    End Function
 
     Private Sub txtSessionQuota_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtSessionQuota.Validating
         If txtSessionQuota.Enabled And Not IsNumeric(txtSessionQuota.Text) Then

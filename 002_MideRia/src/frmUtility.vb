@@ -186,7 +186,7 @@ Partial Public Class frmUtility
 
     Public Declare Function CARRENCRYPT Lib "cardes32.DLL" (ByVal carrickHandle As Integer, ByVal inputBuffer As String, ByVal outputBuffer As String, ByVal numberOfBlocks As Long) As Integer
 
-    Public Declare Function CARRDECRYPT Lib "cardes32.DLL" (ByVal carrickHandle As Integer, ByVal inputBuffer As String, ByVal outputBuffer As String, ByVal numberOfBlocks As Long) As Integer
+    Public Declare Function CARRDECRYPT Lib "cardes32.DLL" (ByVal carrickHandle As Integer, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal inputBuffer As String, ByVal outputBuffer As String, ByVal numberOfBlocks As Long) As Integer
 
     Public Declare Sub CARRCLEARKEYSPACE Lib "cardes32.DLL" (ByVal carrickHandle As Integer)
 

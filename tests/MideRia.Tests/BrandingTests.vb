@@ -125,6 +125,13 @@ Public Class BrandingTests
     Public Sub LicenceYesCreatesTheFileNoDisablesEditingApplyRecordsIt()
         Dim licence = Path.Combine(Install.Dist, "userlicense.txt")
         File.Delete(licence)
+        ' First on the PATH: a notepad.exe that writes down each existing file it is given.
+        Dim bin = Path.Combine(Install.Home, "bin"), log = Path.Combine(Install.Home, "notepad.log")
+        Directory.CreateDirectory(bin)
+        File.WriteAllText(Path.Combine(bin, "notepad.exe"), "#!/bin/sh" & vbLf & "[ -f ""$1"" ] && echo ""$1"" >> """ & log & """" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(bin, "notepad.exe") & """").WaitForExit()
+        Dim oldPath = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & oldPath)
         Dim f = Install.OpenMain()
         Assert.True(f.chkLicenseNo.Checked)
         f.Tab1.SelectedTab = CType(f.chkLicenseYes.Parent.Parent, TabPage)
@@ -139,6 +146,13 @@ Public Class BrandingTests
         Assert.False(f.chkLicenseYes.Checked)
         Ui.Run(Sub() f.chkLicenseYes.Checked = True)
         Assert.Equal({"MideRia|The 'Supplemental Service and License Agreement' is Blank. Click OK to edit the file now."}, Ui.Messages)
+        Ui.Click(f, "EditNotepad")
+        For i = 1 To 50
+            If File.Exists(log) AndAlso File.ReadAllLines(log).Length = 3 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Environment.SetEnvironmentVariable("PATH", oldPath)
+        Assert.Equal({licence, licence, licence}, File.ReadAllLines(log))
 
         Assert.False(MideRia.frmUtility.IncludeLicense)
         Apply(f)
@@ -156,8 +170,10 @@ Public Class BrandingTests
         Assert.Equal("Help desk: call 555-0100 or write to helpdesk@example.com.", t.rtbTechInfo.Text.TrimEnd())
 
         t.rtbTechInfo.Text = "Call 555-0199"
+        t.ActiveControl = t.btnSave
         Ui.Click(t, "btnSave")
         Assert.Equal({"Information|Changes saved successfully."}, Ui.Messages)
+        Assert.Same(t.rtbTechInfo, t.ActiveControl)
         Assert.Equal("Call 555-0199", File.ReadAllText(Path.Combine(Install.Dist, "helpdesk.txt")).TrimEnd())
         t.rtbTechInfo.Text = "unsaved"
         Ui.Click(t, "btnUndoChanges")

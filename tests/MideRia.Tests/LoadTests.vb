@@ -37,9 +37,9 @@ Public Class LoadTests
                       End Sub
         MideRia.mainModule.f1 = New MideRia.frmUtility
         Ui.Run(Sub() MideRia.mainModule.main({"gunlock", "0000000000000000000000000000"}))
-        Assert.StartsWith("Account Group Mismatch|Invalid Account Group encountered.", Ui.Messages(0))
+        ' Once for each account group tried; no other message.
+        Assert.All(Ui.Messages, Sub(m) Assert.StartsWith("Account Group Mismatch|Invalid Account Group encountered.", m))
         Assert.Contains("NOPE-0000", Ui.Messages(0))
-        Assert.DoesNotContain(Ui.Messages, Function(m) m.StartsWith("MideRia."))
         Assert.False(shown)
     End Sub
 

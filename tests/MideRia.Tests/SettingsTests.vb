@@ -158,11 +158,14 @@ Public Class SettingsTests
         Dim plain = "", cipher = ""
         For i = 1 To 99
             ' A cipher text ending in a space or holding a zero byte does not survive as a catalog string.
+            ' Wanted: one whose first 8 bytes of UTF-8 end inside a character (Mono cut such an input
+            ' when it copied it back).
             plain = "Legacy" & i.ToString("00")
             Dim buf = Space(64)
             MideRia.frmUtility.CARRENCRYPT(h, plain, buf, 1)
             cipher = RTrim(buf)
-            If cipher.Length = 8 Then Exit For
+            Dim bytes = Text.Encoding.UTF8.GetBytes(cipher)
+            If cipher.Length = 8 AndAlso bytes.Length > 8 AndAlso (bytes(8) And &HC0) = &H80 Then Exit For
         Next
         MideRia.frmUtility.CARRDESTROYKEYSPACE(h)
         Install.Catalog("UPDATE Preferences SET OverridePW=CAST(X'" & BitConverter.ToString(Text.Encoding.UTF8.GetBytes(cipher)).Replace("-", "") & "' AS TEXT)")
