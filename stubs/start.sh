@@ -3,6 +3,7 @@
 # Usage: stubs/start.sh [args...]   e.g. stubs/start.sh gunlock 000000
 # Builds nothing. MIDERIA_EXE overrides the exe; MIDERIA_HOME (default ~/.mideria) holds the
 # installation, laid out by stubs/install/layout.sh on first use (run it again to start afresh).
+# FONTCONFIG_FILE defaults to stubs/fonts.conf (the forms' font).
 set -eu
 ROOT=$(cd "$(dirname "$0")/.." && pwd)
 EXE=${MIDERIA_EXE:-$ROOT/002_MideRia/src/bin/Debug/net48/MideRia.exe}
@@ -18,7 +19,7 @@ for f in "$HOMEDIR/exedir/"*; do
 done
 
 export MONO_REGISTRY_PATH="$HOMEDIR/registry" ODBCINI="$HOMEDIR/odbc.ini" MONO_IOMAP=all
-export PATH="$ROOT/stubs/bin:$PATH"
+export PATH="$ROOT/stubs/bin:$PATH" FONTCONFIG_FILE="${FONTCONFIG_FILE:-$ROOT/stubs/fonts.conf}"
 if [ -z "${DISPLAY:-}" ]; then
   exec xvfb-run -a mono "$EXEDIR/$(basename "$EXE")" "$@"
 fi

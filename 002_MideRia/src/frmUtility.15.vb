@@ -71,7 +71,7 @@ Partial Public Class frmUtility
         ' The size is fixed only in the Normal window state; maximize and minimize are left alone.
         If Me.WindowState = FormWindowState.Normal Then
             Me.Width = 551
-            Me.Height = 475
+            Me.Height = Math.Max(475, Me.MinimumSize.Height) ' Windows clamps to MinimumSize, Mono does not
         End If
     End Sub
 

@@ -173,19 +173,13 @@ Partial Public Class frmUtility
 
         ' Assigning each index sets the tab order explicitly, with ChangeTextTab ahead of
         ' LocksTab. Removing tabs below depends on these pages being present first. (Under Mono,
-        ' setting TabPages.Item to a page already there throws, so the pages are reordered.)
-        Tab1.Controls.SetChildIndex(BasicTab, 0)
-        Tab1.Controls.SetChildIndex(BackupSetsTab, 1)
-        Tab1.Controls.SetChildIndex(ChangeTextTab, 2)
-        Tab1.Controls.SetChildIndex(LocksTab, 3)
-        Tab1.Controls.SetChildIndex(ChangeDispTab, 4)
-        Tab1.Controls.SetChildIndex(BackupSettingsTab, 5)
-        Tab1.Controls.SetChildIndex(AdvancedTab, 6)
+        ' setting TabPages.Item to a page already there throws, and reordered pages keep their old
+        ' headers, so the pages are added afresh.)
+        Tab1.TabPages.Clear()
+        Tab1.TabPages.AddRange(New TabPage() {BasicTab, BackupSetsTab, ChangeTextTab, LocksTab, ChangeDispTab, BackupSettingsTab, AdvancedTab})
 
-        tab2.Controls.SetChildIndex(SchedulerTab, 0)
-        tab2.Controls.SetChildIndex(AutoTab, 1)
-        tab2.Controls.SetChildIndex(PurgeTab, 2)
-        tab2.Controls.SetChildIndex(ExcludesTab, 3)
+        tab2.TabPages.Clear()
+        tab2.TabPages.AddRange(New TabPage() {SchedulerTab, AutoTab, PurgeTab, ExcludesTab})
 
         ' DBLoaded is reset on every load of the form.
         DBLoaded = False

@@ -20,6 +20,10 @@ Public Class LoadTests
         Assert.True(f.rbWeekly.Checked)
         Assert.Equal({True, True, False, True}, {f.chkMonday.Checked, f.chkWednesday.Checked, f.chkThursday.Checked, f.chkFriday.Checked})
         Assert.Equal("22:00", f.cmbStartTime1.Text)
+        Assert.Equal(500, f.Height) ' the designer's MinimumSize, as Windows clamps it
+        ' Headers are drawn, and hit, in the order of the pages.
+        Dim headers = Enumerable.Range(0, f.Tab1.TabCount).Select(Function(i) f.Tab1.GetTabRect(i).X).ToList()
+        Assert.Equal(headers.OrderBy(Function(x) x), headers)
         Dim cols = Install.Catalog("SELECT name FROM pragma_table_info('Schedule') UNION ALL SELECT name FROM pragma_table_info('Preferences')")
         Assert.Subset(New HashSet(Of String)(cols), New HashSet(Of String)({"PatchNumber", "PatchThreshold", "PatchMode", "Shutdown", "UseTaskScheduler", "WindowsUserName", "WindowsPassword", "SchedulerFlags", "FileSelection", "PurgeDeleted", "PatchRefPath"}))
         Ui.Run(Sub() f.Close())
