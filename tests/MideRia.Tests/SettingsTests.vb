@@ -155,7 +155,7 @@ Public Class SettingsTests
         Dim key = CStr(GetType(MideRia.frmUtility).GetField("DataKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing))
         Dim h = MideRia.frmUtility.CARRCREATEKEYSPACE()
         MideRia.frmUtility.CARRINITIALIZEKEYSPACE(h, key, 8)
-        Dim plain = "", cipher = ""
+        Dim plain = "", cipher = "", bytes As Byte() = Nothing
         For i = 1 To 99
             ' A cipher text ending in a space or holding a zero byte does not survive as a catalog string.
             ' Wanted: one whose first 8 bytes of UTF-8 end inside a character (Mono cut such an input
@@ -164,11 +164,11 @@ Public Class SettingsTests
             Dim buf = Space(64)
             MideRia.frmUtility.CARRENCRYPT(h, plain, buf, 1)
             cipher = RTrim(buf)
-            Dim bytes = Text.Encoding.UTF8.GetBytes(cipher)
+            bytes = Text.Encoding.UTF8.GetBytes(cipher)
             If cipher.Length = 8 AndAlso bytes.Length > 8 AndAlso (bytes(8) And &HC0) = &H80 Then Exit For
         Next
         MideRia.frmUtility.CARRDESTROYKEYSPACE(h)
-        Install.Catalog("UPDATE Preferences SET OverridePW=CAST(X'" & BitConverter.ToString(Text.Encoding.UTF8.GetBytes(cipher)).Replace("-", "") & "' AS TEXT)")
+        Install.Catalog("UPDATE Preferences SET OverridePW=CAST(X'" & BitConverter.ToString(bytes).Replace("-", "") & "' AS TEXT)")
         Dim f = Install.OpenMain()
         Assert.Equal(plain, f.txtOverride.Text)
         Ui.Run(Sub() f.Close())
