@@ -33,10 +33,10 @@ namespace EscrowCheck
             try
             {
                 RegistryKey rsBuild;
-                rsBuild = Registry.LocalMachine.OpenSubKey(@"Software\FennoVik, Inc.\LANREROServer\Settings", true);
+                rsBuild = Registry.LocalMachine.OpenSubKey(@"Software\FennoVik, Inc.\LANREROServer\Settings");
                 if (rsBuild == null)
                 {
-                    rsBuild = Registry.LocalMachine.OpenSubKey(@"Software\Wow6432Node\FennoVik, Inc.\LANREROServer\Settings", true);
+                    rsBuild = Registry.LocalMachine.OpenSubKey(@"Software\Wow6432Node\FennoVik, Inc.\LANREROServer\Settings");
                 }
                 if (rsBuild != null)
                 {
@@ -55,12 +55,14 @@ namespace EscrowCheck
         }
         public static void GetRootFolders()
         {
+            ADODB.Connection adoConn = new ADODB.Connection();
+            ADODB.Recordset adoRSCoinUser = null;
+            bool isOpen = false;
             try
             {
                 ArrayList arrRoot = new ArrayList();
-                ADODB.Connection adoConn = new ADODB.Connection();
                 adoConn.Open(gDSName, gDBUser, gDBPass, 0);
-                ADODB.Recordset adoRSCoinUser;
+                isOpen = true;
                 string strRootName = null;
 
 
@@ -77,6 +79,7 @@ namespace EscrowCheck
                 
                 adoRSCoinUser.Close();
                 adoConn.Close();
+                isOpen = false;
 
                 if (arrRoot.Count > 0)
                 {
@@ -91,6 +94,15 @@ namespace EscrowCheck
             }
             catch (Exception ex)
             {
+                Console.Error.WriteLine(ex.Message);
+                if (isOpen)
+                {
+                    if (adoRSCoinUser != null)
+                    {
+                        adoRSCoinUser.Close();
+                    }
+                    adoConn.Close();
+                }
             }
 
         }
@@ -105,6 +117,7 @@ namespace EscrowCheck
             }
             catch (Exception ex)
             {
+                throw;
             }
             return rsIn;
         }
@@ -117,11 +130,16 @@ namespace EscrowCheck
 
                 if (folder.Exists)
                 {
-                    FileInfo[] rgFiles = folder.GetFiles("escrow.*", SearchOption.AllDirectories);                
+                    FileInfo[] rgFiles = folder.GetFiles("escrow.*");                
 
                     foreach (FileInfo f in rgFiles)
                     {
                         ReadandConvertEscrow(f.FullName);
+                    }
+                    // Each subfolder on its own, so one that cannot be read does not stop the others.
+                    foreach (DirectoryInfo d in folder.GetDirectories())
+                    {
+                        SearchFolders(d.FullName);
                     }
                 }
             }
@@ -306,14 +324,17 @@ namespace EscrowCheck
                 outbyts = CryptoSysAPI.Blowfish.Encrypt(plainbyts, KeyBytes, CryptoSysAPI.Mode.ECB, null);
                 if (outbyts.Length > 0)
                 {
+                    // The new form is written beside the old file first, so a failed write leaves the old file in place.
+                    string strTemp = strFile + ".tmp";
+                    FileStream fs = new FileStream(strTemp, FileMode.Create, FileAccess.Write);
+                    fs.Write(outbyts, 0, Convert.ToInt32(outbyts.Length));
+                    fs.Close();
                     if (File.Exists(strFile))
                     {
                         File.Delete(strFile);
                     }
+                    File.Move(strTemp, strFile);
                     iRet = 0;
-                    FileStream fs = new FileStream(strFile, FileMode.CreateNew, FileAccess.Write);
-                    fs.Write(outbyts, 0, Convert.ToInt32(outbyts.Length));
-                    fs.Close();
                 }
             }
             catch (Exception ex)
