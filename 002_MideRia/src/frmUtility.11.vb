@@ -19,9 +19,10 @@ Partial Public Class frmUtility
         'cbo ComboBox to load with times
         'Earliest (optional) - Minimum value that can be returned
         On Error Resume Next
-        cmbStartTime1.Items.Clear()
+        cbo.Items.Clear()
         Dim bStop As Boolean
-        Dim datTime As Date = #12:00:00 AM#
+        ' Midnight at the end of the day, so that the first step back stays within the Date range.
+        Dim datTime As Date = DateAdd(DateInterval.Day, 1, #12:00:00 AM#)
         Dim lastTime As Date = #12:00:00 AM#
 
         ' The loop walks back from midnight in 15-minute steps. It stops only when both the hour
@@ -29,20 +30,14 @@ Partial Public Class frmUtility
         ' down to 12:15 AM (95 entries), then adds midnight for 96.
         Do While bStop = False
             datTime = DateAdd(DateInterval.Minute, -15, datTime)
-            MsgBox(datTime)
-            MsgBox(Format(datTime, "hh:mm"))
-            cmbStartTime1.Items.Add(Format(datTime, "hh:mm"))
-            MsgBox(Hour(datTime))
-            MsgBox(Hour(Earliest))
-            MsgBox(Minute(datTime))
-            MsgBox(Minute(Earliest))
+            cbo.Items.Add(Format(datTime, "HH:mm"))
             If Hour(datTime) <= Hour(Earliest) Then
                 If Minute(datTime) <= Minute(Earliest) Then
                     bStop = True
                 End If
             End If
         Loop
-        cmbStartTime1.Items.Add(Format(lastTime, "hh:mm"))
+        cbo.Items.Add(Format(lastTime, "HH:mm"))
     End Sub
 
     Private Sub NumericUpDown3_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown3.ValueChanged

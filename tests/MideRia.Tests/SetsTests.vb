@@ -108,6 +108,20 @@ Public Class SetsTests
             Ui.Run(Sub() f.Dispose())
         End Try
     End Sub
+
+    <Fact>
+    Public Sub StartTimesLoadIntoTheComboPassedIn()
+        Install.Fresh()
+        Dim f = Install.OpenMain(lockCode:="")
+        Try
+            Dim cbo As New ComboBox
+            Ui.Run(Sub() Ui.Invoke(f, "LoadTimes", cbo, #12:15:00 AM#))
+            Assert.Equal(New String() {}, Ui.Messages)
+            Assert.Equal(f.cmbStartTime1.Items.Cast(Of String)(), cbo.Items.Cast(Of String)())
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
 End Class
 
 Public Module Sets
