@@ -551,9 +551,8 @@ error_handler:
 
     ''' <summary>
     ''' Weekly mode requires at least one weekday. Monthly mode checks for at least one week of
-    ''' the month and then at least one weekday. In monthly mode the weekday check runs last,
-    ''' and its outcome is the value returned. Any other schedule mode returns False and changes
-    ''' no colours.
+    ''' the month and then at least one weekday, and returns True only when both pass. Any
+    ''' other schedule mode returns False and changes no colours.
     ''' </summary>
     Private Function ValidateOK() As Boolean
         On Error Resume Next
@@ -592,10 +591,9 @@ error_handler:
                 ValidateOK = False
             End If
             ' This runs even when the week check above failed, so both groups can be red at
-            ' once.
+            ' once. A checked weekday keeps the week check's result and its red boxes.
             If chkSunday.Checked = True Or chkMonday.Checked = True Or chkTuesday.Checked = True Or chkWednesday.Checked = True Or chkThursday.Checked = True Or chkFriday.Checked = True Or chkSaturday.Checked = True Then
-                ValidateOK = True
-                Call IsNormal(True)
+                Call IsNormal(ValidateOK)
                 Exit Function
             Else
                 chkSunday.ForeColor = System.Drawing.Color.Red

@@ -110,6 +110,24 @@ Public Class SetsTests
     End Sub
 
     <Fact>
+    Public Sub MonthlyScheduleWithoutAWeekStaysMarked()
+        Install.Fresh()
+        Dim f = Install.OpenMain(lockCode:="")
+        Try
+            Sets.Show(f.chkFirst)
+            Ui.Run(Sub()
+                       f.rbMonthly.Checked = True
+                       f.chkMonday.Checked = True
+                       f.chkFirst.Checked = True
+                       f.chkFirst.Checked = False
+                   End Sub)
+            Assert.Equal({"Red", "False"}, {f.chkFirst.ForeColor.Name, Ui.Invoke(f, "ValidateOK").ToString()})
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub StartTimesLoadIntoTheComboPassedIn()
         Install.Fresh()
         Dim f = Install.OpenMain(lockCode:="")
