@@ -335,14 +335,19 @@ LocalErr:
 				.Fields("Window").Value = setWindow
 				.Fields("StoreMethod").Value = setStoreMethod
 				.Fields("SetsOnServer").Value = setSetsOnServer
-				If .Fields("Permanent").Value <> setPermanent Then
+				If IsDBNull(.Fields("Permanent").Value) OrElse .Fields("Permanent").Value <> setPermanent Then
 					bPermanentSet = True
 					.Fields("Permanent").Value = setPermanent
 				End If
+				.Fields("PurgeDeleted").Value = setPurgeDeleted
 				.Fields("PurgeDays").Value = setPurgeDays
 				.Fields("SizeLimit").Value = setSessionQuota
 				.Fields("CompLevel").Value = setCompLevel
 				.Fields("EncryptMethod").Value = setEncryptMethod
+				.Fields("PatchNumber").Value = lngPatchNumber
+				.Fields("PatchThreshold").Value = lngPatchThreshold
+				.Fields("PatchMode").Value = lngpatchmode
+				.Fields("Shutdown").Value = lngShutdown
 				.Fields("UseTaskScheduler").Value = bTaskSch
 				.Fields("WindowsUserName").Value = strUser
 				.Fields("WindowsPassword").Value = strPass

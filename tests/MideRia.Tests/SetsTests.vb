@@ -110,6 +110,28 @@ Public Class SetsTests
     End Sub
 
     <Fact>
+    Public Sub ScheduleOfASetWithoutAScheduleRowSavesRollForwardPurgeAndShutdown()
+        Install.Fresh()
+        Dim f = Install.OpenMain(lockCode:="")
+        Try
+            Install.Catalog("DELETE FROM Schedule WHERE SetNameID = 1")
+            Sets.Show(f.chkPurgeDeleted)
+            Ui.Run(Sub()
+                       f.chkThresholdValue.Checked = True
+                       f.NumericUpDown3.Value = 5
+                       f.chkDiffMode.Checked = True
+                       f.chkPurgeDeleted.Checked = True
+                       f.chkLogoff.Checked = True
+                   End Sub)
+            Ui.Click(f, "btnSaveSet")
+            Assert.Equal({"Save Set|Preferences Saved."}, Ui.Messages)
+            Assert.Equal({"5|0|1|1|1"}, Install.Catalog("SELECT PatchNumber || '|' || PatchThreshold || '|' || PatchMode || '|' || PurgeDeleted || '|' || Shutdown FROM Schedule WHERE SetNameID = 1"))
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MonthlyScheduleWithoutAWeekStaysMarked()
         Install.Fresh()
         Dim f = Install.OpenMain(lockCode:="")
