@@ -311,8 +311,8 @@ Partial Public Class frmUtility
         Dim sRegRoot As String = "HKEY_LOCAL_MACHINE\SOFTWARE\FennoVik, Inc.\Remote Backup\Settings"
 
         intIndex = cmbPriority.SelectedIndex
-        ' With no selection (-1) no Case matches. sValue is then still empty here, and later
-        ' Select blocks reuse whatever the previous block left in sValue.
+        ' With no selection (-1) no Case matches and sValue is empty. Each later Select block
+        ' empties sValue first, so it never stores the previous block's value.
         Select Case intIndex
             Case 0
                 sValue = "1"
@@ -324,6 +324,7 @@ Partial Public Class frmUtility
         INIWrite(gRBackupReg, sRegRoot, """Priority""", """" & sValue & """")
 
         intIndex = cmbLogLevel.SelectedIndex
+        sValue = ""
         Select Case intIndex
             Case 0
                 sValue = "0" 'none
@@ -332,14 +333,19 @@ Partial Public Class frmUtility
             Case 2
                 sValue = "2" 'FOP Actions?
             Case 3
-                ' Debugging is stored as LogLevel 1 plus Trace=True. Trace is written only for
-                ' this choice, so choosing another level leaves any earlier Trace value in place.
+                ' Debugging is stored as LogLevel 1 plus Trace=True. Any other choice stores
+                ' Trace=False.
                 sValue = "1" 'Debugging (sets LogLevel=1 and Trace = True)
         End Select
         INIWrite(gRBackupReg, sRegRoot, """LogLevel""", """" & sValue & """")
-        If intIndex = 3 Then INIWrite(gRBackupReg, sRegRoot, """Trace""", """True""")
+        If intIndex = 3 Then
+            INIWrite(gRBackupReg, sRegRoot, """Trace""", """True""")
+        Else
+            INIWrite(gRBackupReg, sRegRoot, """Trace""", """False""")
+        End If
 
         intIndex = cmbTransferVerification.SelectedIndex
+        sValue = ""
         Select Case intIndex
             Case 0
                 sValue = "False"
@@ -461,6 +467,7 @@ Partial Public Class frmUtility
 
         End If
         intIndex = cmbShowSchedule.SelectedIndex
+        sValue = ""
         Select Case intIndex
             Case 0
                 sValue = "False"
@@ -551,6 +558,7 @@ Partial Public Class frmUtility
 
 
         intIndex = cmbSkipTempFiles.SelectedIndex
+        sValue = ""
         Select Case intIndex
             Case 0
                 sValue = "True"
@@ -561,6 +569,7 @@ Partial Public Class frmUtility
         INIWrite(gRBackupReg, sRegRoot, """SkipTempFiles""", """" & sValue & """")
 
         intIndex = cmbMode.SelectedIndex
+        sValue = ""
         Select Case intIndex
             Case 0
                 sValue = "False"
@@ -600,6 +609,7 @@ Partial Public Class frmUtility
         End If
 
         intIndex = cmbOverrideAS.SelectedIndex
+        sValue = ""
         Select Case intIndex
             Case 0
                 sValue = "True"

@@ -65,17 +65,19 @@ Public Class SettingsTests
     <Fact>
     Public Sub ApplyWritesEveryBackupOption()
         Install.Fresh()
+        Edit("rbackup.reg", """LogLevel""=""0""", """LogLevel""=""1""" & vbLf & """Trace""=""True""")
         Dim f = Install.OpenMain()
         f.Tab1.SelectedTab = f.AdvancedTab
         f.txtQueueLimit.Text = "400"
         f.radServiceAsk.Checked = True
         f.cmbPriority.SelectedIndex = 2
+        f.cmbLogLevel.SelectedIndex = 1
         Ui.Answers.Enqueue("Yes")
         Ui.Answers.Enqueue("No")
         Ui.Click(f, "btnApply")
         Dim r = Ini("rbackup.reg")
         Assert.Subset(New HashSet(Of String)(r.Keys), New HashSet(Of String)({"Priority", "LogLevel", "VerifyEach", "QuietMode", "StealthMode", "SaveCat", "SkipHidden", "SkipSystem", "SkipReadOnly", "SkipTemporary", "QueueLimit", "UseSubfolders", "SubfolderLimit", "Timeout", "StoreNameChars", "RetainLogs", "ShowSchedule", "BitBackupFolderLimit", "BitMaxMemoryUsage", "BitSpeedLevel", "SkipTempFiles", "AdvancedMode", "InstallService", "InstallOFA", "EnableVSS", "OverrideAS", "PromptTemp", "PromptBit"}))
-        Assert.Equal({"3", "400", "ASK", "True"}, {r("Priority"), r("QueueLimit"), r("InstallService"), r("UseSubfolders")})
+        Assert.Equal({"3", "400", "ASK", "True", "1", "False"}, {r("Priority"), r("QueueLimit"), r("InstallService"), r("UseSubfolders"), r("LogLevel"), r("Trace")})
         Ui.Run(Sub() f.Close())
     End Sub
 
