@@ -463,6 +463,8 @@ Partial Public Class frmUtility
 ' Reached on success and after an error has been reported. Errors during cleanup are ignored.
 exit_handler:
         On Error Resume Next
+        rs.Close()
+        gAdodbcn.Close()
         Exit Function
 error_handler:
         ' After the message, control leaves through exit_handler, so ApplyChanges returns its
