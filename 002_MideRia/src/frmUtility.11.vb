@@ -19,9 +19,10 @@ Partial Public Class frmUtility
         'cbo ComboBox to load with times
         'Earliest (optional) - Minimum value that can be returned
         On Error Resume Next
-        cmbStartTime1.Items.Clear()
+        cbo.Items.Clear()
         Dim bStop As Boolean
-        Dim datTime As Date = #12:00:00 AM#
+        ' Midnight at the end of the day, so that the first step back stays within the Date range.
+        Dim datTime As Date = DateAdd(DateInterval.Day, 1, #12:00:00 AM#)
         Dim lastTime As Date = #12:00:00 AM#
 
         ' The loop walks back from midnight in 15-minute steps. It stops only when both the hour
@@ -29,20 +30,14 @@ Partial Public Class frmUtility
         ' down to 12:15 AM (95 entries), then adds midnight for 96.
         Do While bStop = False
             datTime = DateAdd(DateInterval.Minute, -15, datTime)
-            MsgBox(datTime)
-            MsgBox(Format(datTime, "hh:mm"))
-            cmbStartTime1.Items.Add(Format(datTime, "hh:mm"))
-            MsgBox(Hour(datTime))
-            MsgBox(Hour(Earliest))
-            MsgBox(Minute(datTime))
-            MsgBox(Minute(Earliest))
+            cbo.Items.Add(Format(datTime, "HH:mm"))
             If Hour(datTime) <= Hour(Earliest) Then
                 If Minute(datTime) <= Minute(Earliest) Then
                     bStop = True
                 End If
             End If
         Loop
-        cmbStartTime1.Items.Add(Format(lastTime, "hh:mm"))
+        cbo.Items.Add(Format(lastTime, "HH:mm"))
     End Sub
 
     Private Sub NumericUpDown3_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown3.ValueChanged
@@ -316,8 +311,8 @@ Partial Public Class frmUtility
         Dim sRegRoot As String = "HKEY_LOCAL_MACHINE\SOFTWARE\FennoVik, Inc.\Remote Backup\Settings"
 
         intIndex = cmbPriority.SelectedIndex
-        ' With no selection (-1) no Case matches. sValue is then still empty here, and later
-        ' Select blocks reuse whatever the previous block left in sValue.
+        ' With no selection (-1) no Case matches and sValue is empty. Each later Select block
+        ' empties sValue first, so it never stores the previous block's value.
         Select Case intIndex
             Case 0
                 sValue = "1"
@@ -329,6 +324,7 @@ Partial Public Class frmUtility
         INIWrite(gRBackupReg, sRegRoot, """Priority""", """" & sValue & """")
 
         intIndex = cmbLogLevel.SelectedIndex
+        sValue = ""
         Select Case intIndex
             Case 0
                 sValue = "0" 'none
@@ -337,14 +333,19 @@ Partial Public Class frmUtility
             Case 2
                 sValue = "2" 'FOP Actions?
             Case 3
-                ' Debugging is stored as LogLevel 1 plus Trace=True. Trace is written only for
-                ' this choice, so choosing another level leaves any earlier Trace value in place.
+                ' Debugging is stored as LogLevel 1 plus Trace=True. Any other choice stores
+                ' Trace=False.
                 sValue = "1" 'Debugging (sets LogLevel=1 and Trace = True)
         End Select
         INIWrite(gRBackupReg, sRegRoot, """LogLevel""", """" & sValue & """")
-        If intIndex = 3 Then INIWrite(gRBackupReg, sRegRoot, """Trace""", """True""")
+        If intIndex = 3 Then
+            INIWrite(gRBackupReg, sRegRoot, """Trace""", """True""")
+        Else
+            INIWrite(gRBackupReg, sRegRoot, """Trace""", """False""")
+        End If
 
         intIndex = cmbTransferVerification.SelectedIndex
+        sValue = ""
         Select Case intIndex
             Case 0
                 sValue = "False"
@@ -466,6 +467,7 @@ Partial Public Class frmUtility
 
         End If
         intIndex = cmbShowSchedule.SelectedIndex
+        sValue = ""
         Select Case intIndex
             Case 0
                 sValue = "False"
@@ -556,6 +558,7 @@ Partial Public Class frmUtility
 
 
         intIndex = cmbSkipTempFiles.SelectedIndex
+        sValue = ""
         Select Case intIndex
             Case 0
                 sValue = "True"
@@ -566,6 +569,7 @@ Partial Public Class frmUtility
         INIWrite(gRBackupReg, sRegRoot, """SkipTempFiles""", """" & sValue & """")
 
         intIndex = cmbMode.SelectedIndex
+        sValue = ""
         Select Case intIndex
             Case 0
                 sValue = "False"
@@ -605,6 +609,7 @@ Partial Public Class frmUtility
         End If
 
         intIndex = cmbOverrideAS.SelectedIndex
+        sValue = ""
         Select Case intIndex
             Case 0
                 sValue = "True"

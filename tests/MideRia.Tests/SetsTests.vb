@@ -108,6 +108,60 @@ Public Class SetsTests
             Ui.Run(Sub() f.Dispose())
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ScheduleOfASetWithoutAScheduleRowSavesRollForwardPurgeAndShutdown()
+        Install.Fresh()
+        Dim f = Install.OpenMain(lockCode:="")
+        Try
+            Install.Catalog("DELETE FROM Schedule WHERE SetNameID = 1")
+            Sets.Show(f.chkPurgeDeleted)
+            Ui.Run(Sub()
+                       f.chkThresholdValue.Checked = True
+                       f.NumericUpDown3.Value = 5
+                       f.chkDiffMode.Checked = True
+                       f.chkPurgeDeleted.Checked = True
+                       f.chkLogoff.Checked = True
+                   End Sub)
+            Ui.Click(f, "btnSaveSet")
+            Assert.Equal({"Save Set|Preferences Saved."}, Ui.Messages)
+            Assert.Equal({"5|0|1|1|1"}, Install.Catalog("SELECT PatchNumber || '|' || PatchThreshold || '|' || PatchMode || '|' || PurgeDeleted || '|' || Shutdown FROM Schedule WHERE SetNameID = 1"))
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MonthlyScheduleWithoutAWeekStaysMarked()
+        Install.Fresh()
+        Dim f = Install.OpenMain(lockCode:="")
+        Try
+            Sets.Show(f.chkFirst)
+            Ui.Run(Sub()
+                       f.rbMonthly.Checked = True
+                       f.chkMonday.Checked = True
+                       f.chkFirst.Checked = True
+                       f.chkFirst.Checked = False
+                   End Sub)
+            Assert.Equal({"Red", "False"}, {f.chkFirst.ForeColor.Name, Ui.Invoke(f, "ValidateOK").ToString()})
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StartTimesLoadIntoTheComboPassedIn()
+        Install.Fresh()
+        Dim f = Install.OpenMain(lockCode:="")
+        Try
+            Dim cbo As New ComboBox
+            Ui.Run(Sub() Ui.Invoke(f, "LoadTimes", cbo, #12:15:00 AM#))
+            Assert.Equal(New String() {}, Ui.Messages)
+            Assert.Equal(f.cmbStartTime1.Items.Cast(Of String)(), cbo.Items.Cast(Of String)())
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
 End Class
 
 Public Module Sets
