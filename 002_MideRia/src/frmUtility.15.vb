@@ -164,10 +164,6 @@ Partial Public Class frmUtility
     Function createFieldsCatalog(ByVal pdb As DAO.Database, ByVal TableName As String, ByVal FieldName As String, Optional ByVal FieldType As Integer = 0, Optional ByVal Size As Integer = 0, Optional ByVal AllowZeroLength As Boolean = False) As Boolean
         '' Purpose   : Create new fields into the catalog
         On Error GoTo L2
-        ' This On Error Resume Next replaces the GoTo L2 handler set on the line above, so a
-        ' failing DAO call is skipped and the next statement runs; L2 is then reached only by a
-        ' jump, never by an error.
-        On Error Resume Next
         Dim pTbd As DAO.TableDef
         Dim pFip As DAO.Field
         Dim i As Integer
@@ -226,10 +222,11 @@ Partial Public Class frmUtility
 L1:
         pTbd = Nothing
         Exit Function
-' Any error routed here makes the function return False and leaves through L1, so pTbd is still
-' released.
+' Any error routed here, such as a missing table or a failed append, makes the function return
+' False with the same message and leaves through L1, so pTbd is still released.
 L2:
         createFieldsCatalog = False
+        MsgBox("Unable to create Extra Fields Patch in Catalog Table, Try again Later")
         Resume L1
         Resume
 

@@ -30,6 +30,22 @@ Public Class LoadTests
     End Sub
 
     <Fact>
+    Public Sub AColumnForAMissingTableIsNotReportedCreated()
+        Install.Fresh()
+        Dim f = Install.OpenMain()
+        Dim db = New DAO.DBEngineClass().OpenDatabase(Path.Combine(Install.Dist, "backup.mdb"))
+        Try
+            Dim created As Object = Nothing
+            Ui.Run(Sub() created = Ui.Invoke(f, "createFieldsCatalog", db, "Patches", "PatchNumber", DAO.DataTypeEnum.dbLong, 0, False))
+            Assert.False(created)
+            Assert.Equal(1, Ui.Messages.Count)
+        Finally
+            db.Close()
+            Ui.Run(Sub() f.Close())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UnknownAccountKeyQuits()
         Install.Fresh()
         ' EncryptString of "NOPE-0000", a key the server's Accounts do not hold.
