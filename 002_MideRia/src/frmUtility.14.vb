@@ -625,10 +625,13 @@ errhandler:
 
         lstListAll.Items.Add(sline)
         totalcount = totalcount + 1
-        ' The new line goes straight into the include list without the IsIncluded check used by
-        ' btnInclude_Click.
-        lstInclude.Items.Add(sline)
-        incount = incount + 1
+        ' The same duplicate check as btnInclude_Click, so an extension is never in both lists.
+        If IsIncluded(1, "." & sExt) = False Then
+            lstInclude.Items.Add(sline)
+            incount = incount + 1
+        Else
+            MsgBox("The Selection " & Chr(34) & sline & Chr(34) & " is already a part of the Include/Exclude List.", , "AutoSelect")
+        End If
         UpdateCount()
         btnApply.Enabled = True
 

@@ -542,11 +542,16 @@ L2:
         txtExtension.Text = ""
 
         ' Each list addition is matched by an increment of its counter before UpdateCount, so the
-        ' shown totals stay in step with the lists.
+        ' shown totals stay in step with the lists. As in btnExclude_Click, an extension already
+        ' in either list is not added to the exclude list again.
         lstListAll.Items.Add(tLine)
         totalcount = totalcount + 1
-        lstExclude.Items.Add(tLine)
-        excount = excount + 1
+        If IsIncluded(2, "." & Extension) = False Then
+            lstExclude.Items.Add(tLine)
+            excount = excount + 1
+        Else
+            MsgBox("The Selection " & Chr(34) & tLine & Chr(34) & " is already a part of the Include/Exclude List.", , "AutoSelect")
+        End If
         UpdateCount()
         btnApply.Enabled = True
     End Sub
