@@ -477,6 +477,9 @@ errhandler:
 
 errclose:
         On Error Resume Next
+        ' An error while a list is written leaves its file open; both numbers are closed here.
+        FileClose(1)
+        FileClose(2)
         rs.Close()
         rs = Nothing
         dbconnection.Close()
