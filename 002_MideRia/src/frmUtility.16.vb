@@ -175,9 +175,11 @@ ErrHandler1:
         If txtWildcardFilename.Text = "" Then
             strFileToAdd = True
         Else
-            ' Entries are compared exactly as typed, with no trimming. "*.tmp; *.log" therefore
-            ' yields " *.log" with a leading space.
+            ' Entries are trimmed, so "*.tmp; *.log" yields "*.log".
             strFiles = Split(txtWildcardFilename.Text, ";")
+            For lngcounter = 0 To UBound(strFiles)
+                strFiles(lngcounter) = Trim(strFiles(lngcounter))
+            Next
         End If
 
         setid = GetSetID()
@@ -215,9 +217,10 @@ ErrHandler1:
                 If TypeOfWildCard(rstbackupset.Fields("FileName").Value) = 1 Then
                     ' A kept row is recorded in newcol so the adding loop below can skip it. For
                     ' example, with table "*.tmp","*.bak" and text "*.tmp;*.log", "*.bak" is
-                    ' deleted and "*.log" is added.
+                    ' deleted and "*.log" is added. Each entry keeps at most one row, so a
+                    ' repeated row matches the next equal entry, or is deleted.
                     For lngcounter = 0 To UBound(strFiles)
-                        If rstbackupset.Fields("Filename").Value = strFiles(lngcounter) Then
+                        If rstbackupset.Fields("Filename").Value = strFiles(lngcounter) And Not newcol.Contains(lngcounter.ToString) Then
                             newcol.Add((rstbackupset.Fields("FileName").Value), (lngcounter.ToString), Nothing, Nothing)
                             blngMatch = False
                             Exit For
@@ -240,7 +243,8 @@ ErrHandler1:
                         Exit For
                     End If
                 Next lngcounter2
-                If strFileToAdd Then
+                ' Only filename wildcards are added, as only they are loaded and deleted here.
+                If strFileToAdd And TypeOfWildCard(strFiles(lngcounter)) = 1 Then
                     rstbackupset.AddNew()
                     rstbackupset.Fields("SetNameID").Value = CInt(setid)
                     ' FilePath 'WILDCARDS' is what LoadWildcards and the update handlers select
@@ -410,6 +414,9 @@ ErrorHandler1:
             strFileToAdd = True
         Else
             strFiles = Split(txtWildcardFolders.Text, ";")
+            For lngcounter = 0 To UBound(strFiles)
+                strFiles(lngcounter) = Trim(strFiles(lngcounter))
+            Next
         End If
 
         setid = GetSetID()
@@ -444,7 +451,7 @@ ErrorHandler1:
                 'only check rows for folders
                 If TypeOfWildCard(rstbackupset.Fields("FileName").Value) = 2 Then
                     For lngcounter = 0 To UBound(strFiles)
-                        If rstbackupset.Fields("Filename").Value = strFiles(lngcounter) Then
+                        If rstbackupset.Fields("Filename").Value = strFiles(lngcounter) And Not newcol.Contains(lngcounter.ToString) Then
                             newcol.Add((rstbackupset.Fields("Filename").Value), (lngcounter.ToString), Nothing, Nothing)
                             blngMatch = False
                             Exit For
@@ -467,7 +474,7 @@ ErrorHandler1:
                         Exit For
                     End If
                 Next lngcounter2
-                If strFileToAdd Then
+                If strFileToAdd And TypeOfWildCard(strFiles(lngcounter)) = 2 Then
                     rstbackupset.AddNew()
                     rstbackupset.Fields("SetNameID").Value = CInt(setid)
                     rstbackupset.Fields("FilePath").Value = "WILDCARDS"

@@ -62,6 +62,41 @@ Public Class ExclusionsTests
     End Sub
 
     <Fact>
+    Public Sub FileListEntriesAreTrimmedAndOnlyFileWildcardsAdded()
+        Install.Fresh()
+        Dim f = Install.OpenMain(lockCode:="")
+        Try
+            Sets.Show(f.txtWildcardFilename)
+            Ui.Click(f, "btnWildFileEdit")
+            Ui.Run(Sub() f.txtWildcardFilename.Text = "~*; *.log;notes.txt;")
+            Ui.Answers = New Queue(Of String)({"No"})
+            Ui.Click(f, "btnWildFileUpdate")
+            Assert.Equal({"%Cookies%", "%Temporary Internet Files%", "*.log", "?Temp?", "~*"}, Wildcards(1))
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AFileEntryTypedTwiceUpdatesAgain()
+        Install.Fresh()
+        Dim f = Install.OpenMain(lockCode:="")
+        Try
+            Sets.Show(f.txtWildcardFilename)
+            For Each typed In {"~*;*.bak;*.log;*.log", "~*;*.log;*.log"}
+                Ui.Click(f, "btnWildFileEdit")
+                Ui.Run(Sub() f.txtWildcardFilename.Text = typed)
+                Ui.Answers = New Queue(Of String)({"No"})
+                Ui.Click(f, "btnWildFileUpdate")
+                Assert.StartsWith("Make Default?|", Ui.Messages.Single())
+            Next
+            Assert.Equal({"%Cookies%", "%Temporary Internet Files%", "*.log", "*.log", "?Temp?", "~*"}, Wildcards(1))
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AutoSelectListsFillMoveAddAndSave()
         Install.Fresh()
         Dim f = Install.OpenMain(lockCode:="")
