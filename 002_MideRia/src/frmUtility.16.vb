@@ -268,7 +268,7 @@ ErrHandler1:
                 If AddExclusionsToINI(1, txtWildcardFilename.Text) Then
                     MsgBox("Updated successfully.", vbOKOnly, "Update")
                 Else
-                    MsgBox("Updated successfully.", vbOKOnly, "Update")
+                    MsgBox("The defaults were not changed.", vbOKOnly, "Update")
                 End If
             End If
         End If
@@ -313,6 +313,8 @@ ErrorHandler1:
 					resp = MsgBox("Wildcard File Exclusions already exist. Do you wish to replace them?", vbYesNo, "Replace?")
 					If resp = vbYes Then
 						INIWrite(gRBackupINI, "Exclusions", "WildcardFiles", data)
+					Else
+						Exit Function
 					End If
 				Else
 					'Add new value = Yes
@@ -329,6 +331,8 @@ ErrorHandler1:
 					resp = MsgBox("Wildcard Folder Exclusions already exist. Do you wish to replace them?", vbYesNo, "Replace?")
 					If resp = vbYes Then
 						INIWrite(gRBackupINI, "Exclusions", "WildcardFolders", data)
+					Else
+						Exit Function
 					End If
 				Else
 					'Add new value = Yes
@@ -345,6 +349,8 @@ ErrorHandler1:
 					resp = MsgBox("Virtual Exclusions already exist. Do you wish to replace them?", vbYesNo, "Replace?")
 					If resp = vbYes Then
 						INIWrite(gRBackupINI, "Exclusions", "VirtualFolders", data)
+					Else
+						Exit Function
 					End If
 				Else
 					'Add new value = Yes
@@ -353,9 +359,8 @@ ErrorHandler1:
 
 		End Select
 
-        ' Set on every path, including a declined replacement, since errors in this function are
-        ' resumed past.
-        AddExclusionsToINI = True
+        ' A declined replacement has left with False above; an error resumed past gives False too.
+        AddExclusionsToINI = (Err.Number = 0)
     End Function
 
 	''' <summary>
@@ -495,7 +500,7 @@ ErrorHandler1:
                     MsgBox("Updated successfully.", vbOKOnly, "Update")
 
                 Else
-                    MsgBox("Updated successfully.", vbOKOnly, "Update")
+                    MsgBox("The defaults were not changed.", vbOKOnly, "Update")
                 End If
             End If
         End If
@@ -610,7 +615,7 @@ ErrorHandler1:
                 MsgBox("Updated successfully.", vbOKOnly, "Update")
 
             Else
-                MsgBox("Updated successfully.", vbOKOnly, "Update")
+                MsgBox("The defaults were not changed.", vbOKOnly, "Update")
             End If
         End If
 
