@@ -477,6 +477,9 @@ errhandler:
 
 errclose:
         On Error Resume Next
+        ' An error while a list is written leaves its file open; both numbers are closed here.
+        FileClose(1)
+        FileClose(2)
         rs.Close()
         rs = Nothing
         dbconnection.Close()
@@ -625,10 +628,13 @@ errhandler:
 
         lstListAll.Items.Add(sline)
         totalcount = totalcount + 1
-        ' The new line goes straight into the include list without the IsIncluded check used by
-        ' btnInclude_Click.
-        lstInclude.Items.Add(sline)
-        incount = incount + 1
+        ' The same duplicate check as btnInclude_Click, so an extension is never in both lists.
+        If IsIncluded(1, "." & sExt) = False Then
+            lstInclude.Items.Add(sline)
+            incount = incount + 1
+        Else
+            MsgBox("The Selection " & Chr(34) & sline & Chr(34) & " is already a part of the Include/Exclude List.", , "AutoSelect")
+        End If
         UpdateCount()
         btnApply.Enabled = True
 

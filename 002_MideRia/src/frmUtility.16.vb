@@ -175,9 +175,11 @@ ErrHandler1:
         If txtWildcardFilename.Text = "" Then
             strFileToAdd = True
         Else
-            ' Entries are compared exactly as typed, with no trimming. "*.tmp; *.log" therefore
-            ' yields " *.log" with a leading space.
+            ' Entries are trimmed, so "*.tmp; *.log" yields "*.log".
             strFiles = Split(txtWildcardFilename.Text, ";")
+            For lngcounter = 0 To UBound(strFiles)
+                strFiles(lngcounter) = Trim(strFiles(lngcounter))
+            Next
         End If
 
         setid = GetSetID()
@@ -215,9 +217,10 @@ ErrHandler1:
                 If TypeOfWildCard(rstbackupset.Fields("FileName").Value) = 1 Then
                     ' A kept row is recorded in newcol so the adding loop below can skip it. For
                     ' example, with table "*.tmp","*.bak" and text "*.tmp;*.log", "*.bak" is
-                    ' deleted and "*.log" is added.
+                    ' deleted and "*.log" is added. Each entry keeps at most one row, so a
+                    ' repeated row matches the next equal entry, or is deleted.
                     For lngcounter = 0 To UBound(strFiles)
-                        If rstbackupset.Fields("Filename").Value = strFiles(lngcounter) Then
+                        If rstbackupset.Fields("Filename").Value = strFiles(lngcounter) And Not newcol.Contains(lngcounter.ToString) Then
                             newcol.Add((rstbackupset.Fields("FileName").Value), (lngcounter.ToString), Nothing, Nothing)
                             blngMatch = False
                             Exit For
@@ -240,7 +243,8 @@ ErrHandler1:
                         Exit For
                     End If
                 Next lngcounter2
-                If strFileToAdd Then
+                ' Only filename wildcards are added, as only they are loaded and deleted here.
+                If strFileToAdd And TypeOfWildCard(strFiles(lngcounter)) = 1 Then
                     rstbackupset.AddNew()
                     rstbackupset.Fields("SetNameID").Value = CInt(setid)
                     ' FilePath 'WILDCARDS' is what LoadWildcards and the update handlers select
@@ -264,7 +268,7 @@ ErrHandler1:
                 If AddExclusionsToINI(1, txtWildcardFilename.Text) Then
                     MsgBox("Updated successfully.", vbOKOnly, "Update")
                 Else
-                    MsgBox("Updated successfully.", vbOKOnly, "Update")
+                    MsgBox("The defaults were not changed.", vbOKOnly, "Update")
                 End If
             End If
         End If
@@ -309,6 +313,8 @@ ErrorHandler1:
 					resp = MsgBox("Wildcard File Exclusions already exist. Do you wish to replace them?", vbYesNo, "Replace?")
 					If resp = vbYes Then
 						INIWrite(gRBackupINI, "Exclusions", "WildcardFiles", data)
+					Else
+						Exit Function
 					End If
 				Else
 					'Add new value = Yes
@@ -325,6 +331,8 @@ ErrorHandler1:
 					resp = MsgBox("Wildcard Folder Exclusions already exist. Do you wish to replace them?", vbYesNo, "Replace?")
 					If resp = vbYes Then
 						INIWrite(gRBackupINI, "Exclusions", "WildcardFolders", data)
+					Else
+						Exit Function
 					End If
 				Else
 					'Add new value = Yes
@@ -341,6 +349,8 @@ ErrorHandler1:
 					resp = MsgBox("Virtual Exclusions already exist. Do you wish to replace them?", vbYesNo, "Replace?")
 					If resp = vbYes Then
 						INIWrite(gRBackupINI, "Exclusions", "VirtualFolders", data)
+					Else
+						Exit Function
 					End If
 				Else
 					'Add new value = Yes
@@ -349,9 +359,8 @@ ErrorHandler1:
 
 		End Select
 
-        ' Set on every path, including a declined replacement, since errors in this function are
-        ' resumed past.
-        AddExclusionsToINI = True
+        ' A declined replacement has left with False above; an error resumed past gives False too.
+        AddExclusionsToINI = (Err.Number = 0)
     End Function
 
 	''' <summary>
@@ -410,6 +419,9 @@ ErrorHandler1:
             strFileToAdd = True
         Else
             strFiles = Split(txtWildcardFolders.Text, ";")
+            For lngcounter = 0 To UBound(strFiles)
+                strFiles(lngcounter) = Trim(strFiles(lngcounter))
+            Next
         End If
 
         setid = GetSetID()
@@ -444,7 +456,7 @@ ErrorHandler1:
                 'only check rows for folders
                 If TypeOfWildCard(rstbackupset.Fields("FileName").Value) = 2 Then
                     For lngcounter = 0 To UBound(strFiles)
-                        If rstbackupset.Fields("Filename").Value = strFiles(lngcounter) Then
+                        If rstbackupset.Fields("Filename").Value = strFiles(lngcounter) And Not newcol.Contains(lngcounter.ToString) Then
                             newcol.Add((rstbackupset.Fields("Filename").Value), (lngcounter.ToString), Nothing, Nothing)
                             blngMatch = False
                             Exit For
@@ -467,7 +479,7 @@ ErrorHandler1:
                         Exit For
                     End If
                 Next lngcounter2
-                If strFileToAdd Then
+                If strFileToAdd And TypeOfWildCard(strFiles(lngcounter)) = 2 Then
                     rstbackupset.AddNew()
                     rstbackupset.Fields("SetNameID").Value = CInt(setid)
                     rstbackupset.Fields("FilePath").Value = "WILDCARDS"
@@ -488,7 +500,7 @@ ErrorHandler1:
                     MsgBox("Updated successfully.", vbOKOnly, "Update")
 
                 Else
-                    MsgBox("Updated successfully.", vbOKOnly, "Update")
+                    MsgBox("The defaults were not changed.", vbOKOnly, "Update")
                 End If
             End If
         End If
@@ -603,7 +615,7 @@ ErrorHandler1:
                 MsgBox("Updated successfully.", vbOKOnly, "Update")
 
             Else
-                MsgBox("Updated successfully.", vbOKOnly, "Update")
+                MsgBox("The defaults were not changed.", vbOKOnly, "Update")
             End If
         End If
 
