@@ -12,13 +12,13 @@ Partial Public Class frmUtility
 
     ''' <summary>
     ''' Copies the installer files from setdbpath into Web\OnlineInstaller under the folder
-    ''' UpFolder returns for setdbpath. On Error Resume Next skips any copy that fails and moves
-    ''' on to the next file, and the function still returns True, so the result does not show
-    ''' which files arrived.
+    ''' UpFolder returns for setdbpath. A copy that fails is noted and the next file is still
+    ''' copied; the function returns True only when every copy succeeded.
     ''' </summary>
     Private Function CopyFiles() As Boolean
-        On Error Resume Next
+        On Error GoTo CopyErr
 
+        Dim bFailed As Boolean
         Dim originalfile As String
         Dim newfile As String
 
@@ -95,7 +95,12 @@ Partial Public Class frmUtility
             FileCopy(originalfile, newfile)
         End If
 
-        CopyFiles = True
+        CopyFiles = Not bFailed
+        Exit Function
+
+CopyErr:
+        bFailed = True
+        Resume Next
     End Function
 
     Public Sub CheckForExistingInstance()
@@ -337,9 +342,10 @@ Partial Public Class frmUtility
 gExit:
         On Error Resume Next
         bLoading = False
+        Me.Cursor = Cursors.Default
         Exit Sub
-' The error is reported through StdError, and then gExit clears bLoading so the form does not stay
-' in its loading state.
+' The error is reported through StdError, and then gExit clears bLoading and restores the cursor so
+' the form does not stay in its loading state.
 gEH:
         StdError(Err.Number, Err.Description, Err.Source, "MideRia.Form.Load")
         Resume gExit

@@ -219,8 +219,10 @@ PROC_ERR:
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim exeResult, exeBool As Boolean, fullFilename As String
-        ' A failing statement is skipped and execution goes on with the next one.
-        On Error Resume Next
+        Dim exeBuilt, exeFailed As Boolean
+        ' A failing statement (a locked file that cannot be deleted, a zip setting) ends the run
+        ' and is reported.
+        On Error GoTo ExeErr
 
         If txtSelfExeName.Text = "" Then
             MsgBox("Invalid Entry. Please specify Executable Filename.", MsgBoxStyle.OkOnly, "Validate Entries")
@@ -371,12 +373,14 @@ PROC_ERR:
                 objErr = objZip.Zip()
 
                 If objErr = xcdError.xerSuccess Then
+                    exeBuilt = True
                     If chkSign.Checked = True Then
                         ' Shell returns without waiting, so the next edition is built while
                         ' signcode.exe may still be open.
                         Shell(Application.StartupPath & "\signcode.exe", AppWinStyle.NormalFocus)
                     End If
                 Else
+                    exeFailed = True
                     Cursor.Current = Cursors.Default
                     MsgBox(objZip.GetErrorDescription(CInt(CObj(objZip).xvtError), objErr), MsgBoxStyle.SystemModal)
                 End If
@@ -388,8 +392,15 @@ PROC_ERR:
 
         Cursor.Current = Cursors.Default
 
-        MsgBox("Self-extracting Executable(s) created successfully.", MsgBoxStyle.SystemModal)
+        ' Success is shown only when an edition was built and none failed.
+        If exeBuilt And Not exeFailed Then
+            MsgBox("Self-extracting Executable(s) created successfully.", MsgBoxStyle.SystemModal)
+        End If
+        Exit Sub
 
+ExeErr:
+        Cursor.Current = Cursors.Default
+        frmUtility.StdError(Err.Number, Err.Description, Err.Source, "RBS Utility.Button5_Click")
     End Sub
 
     ''' <summary>

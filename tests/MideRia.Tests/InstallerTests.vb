@@ -98,6 +98,43 @@ Public Class InstallerTests
     End Sub
 
     <Fact>
+    Public Sub SingleExeWithNoEditionTickedReportsNoSuccess()
+        Install.Fresh()
+        Dim f = Install.OpenMain()
+        Dim target = Directory.CreateDirectory(Path.Combine(Home, "noedition")).FullName
+        Try
+            Build(f, "btnSingleExe", Sub(c)
+                                         Ui.Invoke(c, "LinkLabel1_LinkClicked", Nothing, Nothing)
+                                         Dim editions = Application.OpenForms.OfType(Of MideRia.frmpackages)().First()
+                                         editions.chkPackage1.Checked = False
+                                         editions.chkPackage2.Checked = False
+                                         editions.chkPackage3.Checked = False
+                                         editions.Button1.PerformClick()
+                                         c.txtSelfExeName.Text = "backup"
+                                         c.txtExeDestFolder.Text = target
+                                         c.Button5.PerformClick()
+                                     End Sub)
+            Assert.Empty(Directory.GetFiles(target))
+            Assert.DoesNotContain("MideRia|Self-extracting Executable(s) created successfully.", Ui.Messages)
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OnlineInstallerCopyReportsAMissingFile()
+        Install.Fresh()
+        Dim f = Install.OpenMain()
+        Try
+            File.Delete(Path.Combine(Dist, "rcap.ini"))
+            Assert.False(CBool(Ui.Invoke(f, "CopyFiles")))
+            Assert.True(File.Exists(Path.Combine(Home, "Web", "OnlineInstaller", "clsetup.ini")))   ' the other files are still copied
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub WebAgentNeedsTheServerAndPacksItsConfiguration()
         Install.Fresh()
         Dim f = Install.OpenMain()
