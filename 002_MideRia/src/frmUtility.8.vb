@@ -591,8 +591,8 @@ ErrHandler:
         Dim rsSet As Recordset
         Dim strSQL As String
         Dim io As Integer
-        ' bLoading stays True while rows are processed; an error jumps to the handler before it is
-        ' set back to False.
+        ' bLoading stays True while rows are processed; CleanUp sets it back to False, also after
+        ' an error.
         bLoading = True
         Dim strSelSet As String
         strDB = AppendBS(setdbpath) & "backup.mdb"
@@ -635,9 +635,9 @@ ErrHandler:
 
             rsSet.MoveNext()
         Loop
-        bLoading = False
 
 CleanUp:
+        bLoading = False
         ' Errors while closing are ignored; rsSet may be Nothing if the query never ran.
         On Error Resume Next
         rsSet.Close()

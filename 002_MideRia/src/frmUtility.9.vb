@@ -430,8 +430,8 @@ Partial Public Class frmUtility
         ' "(Incr,Weekly:Mon,Fri 02:30 PM)+". If BUType is outside 1 to 4, BType stays unset and
         ' the text starts "(,".
         BackupScheduleText = "(" & BType & "," & Monthly & " " & fulltime & ")" & works
-        LoadingSet = False
 exitPopulate:
+        LoadingSet = False
         Exit Function
 errPopulate:
         ' After an error the function still leaves through exitPopulate, returning an empty

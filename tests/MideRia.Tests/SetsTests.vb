@@ -108,6 +108,27 @@ Public Class SetsTests
             Ui.Run(Sub() f.Dispose())
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ASetThatCannotBeShownLeavesChangesToTheUser()
+        Install.Fresh()
+        ' Set 2 "Mail Archive" has no schedule row, so showing it fails.
+        Install.Catalog("DELETE FROM Schedule WHERE SetNameID = 2")
+        Dim f = Install.OpenMain(lockCode:="")
+        Try
+            Ui.Run(Sub() f.cmbBackupSet.SelectedIndex = 1)
+            Assert.StartsWith("MideRia.BackupScheduleText()|", Ui.Messages.Single())
+            ' Turning Keep Last Version off asks first.
+            Sets.Show(f.chkKLV)
+            Ui.Run(Sub()
+                       f.chkKLV.Checked = True
+                       f.chkKLV.Checked = False
+                   End Sub)
+            Assert.StartsWith("Keep Latest Version|", Ui.Messages.Single())
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
 End Class
 
 Public Module Sets
