@@ -38,6 +38,7 @@ Partial Public Class frmUtility
 		Loop 
 		
 ExitHere: 
+		On Error Resume Next
 		rsSetNames.Close()
 		rsSetNames = Nothing
 		cnBackup.Close()
@@ -66,8 +67,9 @@ ErrorHandler:
 		
 		rsRecSet = dbCreate.OpenRecordset("Select max(ID)As [mxid] FROM SetNames")
 		rsRecSet.MoveFirst()
-		' The new ID is one above the current maximum, e.g. a highest ID of 7 gives 8.
-		lngID = rsRecSet.Fields("mxid").Value + 1
+		' The new ID is one above the current maximum, e.g. a highest ID of 7 gives 8; an empty
+		' table, whose maximum is Null, gives 1.
+		lngID = IIf(IsDBNull(rsRecSet.Fields("mxid").Value), 0, rsRecSet.Fields("mxid").Value) + 1
 		rsRecSet.Close()
 		
 		qdQueryDef = dbCreate.CreateQueryDef("", sInsertNewSet)
@@ -83,6 +85,7 @@ ErrorHandler:
 		
 		
 ExitHere: 
+		On Error Resume Next
 		rsRecSet.Close()
 		rsRecSet = Nothing
 		qdQueryDef = Nothing
@@ -145,7 +148,7 @@ ErrorHandler:
 		qdQueryDef = Nothing
 		
 		
-		sSchRet = "SELECT Schedule.SetNameID, Schedule.Frequency, Schedule.StartTime, Schedule.ServerTime, Schedule.Window, Schedule.StoreMethod, Schedule.Permanent, Schedule.PurgeDays, Schedule.SizeLimit, Schedule.SetsOnServer, Schedule.CompLevel, Schedule.EncryptMethod, Schedule.Every, Schedule.First, Schedule.Second, Schedule.Third, Schedule.Fourth, Schedule.Sun, Schedule.Fifth, Schedule.Mon, Schedule.Tue, Schedule.Wed, Schedule.Thu, Schedule.Fri, Schedule.Sat, Schedule.PatchNumber, Schedule.PatchThreshold, Schedule.PatchMode, Schedule.Shutdown, SetNames.BUType, SetNames.AutoSelect FROM Schedule INNER JOIN SetNames ON Schedule.SetNameID = SetNames.ID "
+		sSchRet = "SELECT Schedule.SetNameID, Schedule.Frequency, Schedule.StartTime, Schedule.ServerTime, Schedule.Window, Schedule.StoreMethod, Schedule.Permanent, Schedule.PurgeDays, Schedule.SizeLimit, Schedule.SetsOnServer, Schedule.CompLevel, Schedule.EncryptMethod, Schedule.Every, Schedule.First, Schedule.Second, Schedule.Third, Schedule.Fourth, Schedule.Sun, Schedule.Fifth, Schedule.Mon, Schedule.Tue, Schedule.Wed, Schedule.Thu, Schedule.Fri, Schedule.Sat, Schedule.PatchNumber, Schedule.PatchThreshold, Schedule.PatchMode, Schedule.Shutdown, SetNames.AutoSelect FROM Schedule INNER JOIN SetNames ON Schedule.SetNameID = SetNames.ID "
 		rsOld = dbCreate.OpenRecordset(sSchRet & "WHERE (((Schedule.SetNameID)=" & oldID & "));")
 		rsNew = dbCreate.OpenRecordset(sSchRet & "WHERE (((Schedule.SetNameID)=" & newID & "));")
 		
@@ -153,13 +156,15 @@ ErrorHandler:
 		If Not rsOld.EOF And Not rsNew.EOF Then
 			rsNew.Edit()
 			' Index 0 is Schedule.SetNameID and is skipped so the copied schedule stays attached
-			' to newID; every later column, including the joined SetNames.BUType and AutoSelect,
-			' takes the old set's value. Only the first schedule row of each set is touched.
+			' to newID; every later column, including the joined SetNames.AutoSelect, takes the old
+			' set's value (BUType is not among them: it keeps intSetType). Only the first schedule
+			' row of each set is touched.
 			For Idx = 1 To rsOld.Fields.Count - 1
 				rsNew.Fields(Idx).Value = rsOld.Fields(Idx).Value
 			Next Idx
 			rsNew.Update()
 		End If
+		CopySets = True
 ExitHere: 
 		On Error Resume Next
 		qdQueryDef = Nothing

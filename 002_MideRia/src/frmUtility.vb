@@ -96,7 +96,7 @@ Partial Public Class frmUtility
     ''' These statements use Jet SQL with a PARAMETERS clause. Each bracketed name is declared there
     ''' and must be given a value before the query runs, or execution fails.
     ''' </summary>
-    Public Const sInsertNewSet As String = "parameters newName String, newID Long; insert into SetNames (ID, Name) Select [newID], [newName] from setnames"
+    Public Const sInsertNewSet As String = "parameters newName String, newID Long; insert into SetNames (ID, Name) Values ([newID], [newName])"
     ''' <summary>
     ''' On an empty SetNames table, Max returns one row holding Null rather than no rows. Whoever
     ''' reads this result has to handle Null before converting it to a number.

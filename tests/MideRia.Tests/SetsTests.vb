@@ -110,6 +110,65 @@ Public Class SetsTests
     End Sub
 
     <Fact>
+    Public Sub NewSetTakesTheTypeChosenOnScreen()
+        Install.Fresh()
+        Dim f = Install.OpenMain(lockCode:="")
+        Try
+            ' Set 1 "Documents" is a BitBackup; the copy is made as a Full backup.
+            Sets.Show(f.btnNewSet)
+            Ui.Run(Sub() f.rbFull.Checked = True)
+            Ui.Answers = New Queue(Of String)({"Copy"})
+            Ui.Click(f, "btnNewSet")
+            Assert.Equal({"Copy|3", "Documents|4"}, Install.Catalog("SELECT Name || '|' || BUType FROM SetNames WHERE ID IN (1, 3) ORDER BY Name"))
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewSetOnACatalogWithoutSets()
+        Install.Fresh()
+        Install.Catalog("DELETE FROM SetNames")
+        Dim f = Install.OpenMain(lockCode:="")
+        Try
+            Sets.Show(f.btnNewSet)
+            Ui.Answers = New Queue(Of String)({"First"})
+            Ui.Click(f, "btnNewSet")
+            Assert.Equal({"1|First"}, Install.Catalog("SELECT ID || '|' || Name FROM SetNames"))
+        Finally
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewSetEndsWhenTheCatalogCannotBeOpened()
+        Install.Fresh()
+        Dim f = Install.OpenMain(lockCode:="")
+        ' A routine that keeps showing its error box never returns: the watchdog ends the click.
+        Dim main = Threading.Thread.CurrentThread, watchdog As New Timer With {.Interval = 200}
+        AddHandler watchdog.Tick, Sub()
+                                      If Ui.Messages.Count > 20 Then
+                                          watchdog.Stop()
+                                          main.Abort()
+                                      End If
+                                  End Sub
+        Try
+            Sets.Show(f.btnNewSet)
+            File.Delete(Path.Combine(Install.Dist, "backup.mdb"))
+            Ui.Answers = New Queue(Of String)({"Copy"})
+            watchdog.Start()
+            Ui.Click(f, "btnNewSet")
+            Assert.Single(Ui.Messages.Where(Function(m) m.StartsWith("MideRia.NewSetNameID()|")))
+        Catch ex As Threading.ThreadAbortException
+            Threading.Thread.ResetAbort()
+            Assert.True(False, "New Set shows its error again and again: " & Ui.Messages.Last())
+        Finally
+            watchdog.Dispose()
+            Ui.Run(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ASetThatCannotBeShownLeavesChangesToTheUser()
         Install.Fresh()
         ' Set 2 "Mail Archive" has no schedule row, so showing it fails.
