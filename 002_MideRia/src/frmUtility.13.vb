@@ -568,12 +568,12 @@ ErrorHandler:
 		' the size check and returns True.
 		Select Case iconnumber
 			Case 1
-				If pic.Image.Height <> iconY Or pic.Image.Width <> iconX Then
+				If fico.Height <> iconY Or fico.Width <> iconX Then
 					CheckIcon = False
 					Exit Function
 				End If
 			Case 2, 3, 4
-				If pic.Image.Height <> rbsmall Or pic.Image.Width <> iHSize Then
+				If fico.Height <> rbsmall Or fico.Width <> iHSize Then
 					CheckIcon = False
 					Exit Function
 				End If

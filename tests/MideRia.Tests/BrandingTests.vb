@@ -118,6 +118,11 @@ Public Class BrandingTests
         Assert.StartsWith("CheckIcon|Error - ", Ui.Messages(0))
         Assert.Equal("Filename Invalid|Filename Mismatch. Make sure the filename and format for customization files remain the same.", Ui.Messages(1))
         Assert.Equal(before, Dist("rbicon1.ico"))
+        ' An icon of the wrong size (rbicon1 must be 16x16) is refused as well.
+        Ui.OnDialog = Pick(Picture("rbicon1.ico", "32x32"))
+        ClickOnTab(f, "btnrbicon1")
+        Assert.Equal({"Filename Invalid|Filename Mismatch. Make sure the filename and format for customization files remain the same."}, Ui.Messages)
+        Assert.Equal(before, Dist("rbicon1.ico"))
         f.Dispose()
     End Sub
 
