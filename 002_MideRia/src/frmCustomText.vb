@@ -42,7 +42,8 @@ Public Class frmCustomText
     End Function
 
     Private Sub INIWrite(ByVal INIPath As String, ByVal SectionName As String, ByVal KeyName As String, ByVal TheValue As String)
-        WritePrivateProfileString(SectionName, KeyName, TheValue, INIPath)
+        ' An INI value ends at its line, so line breaks typed or pasted into the boxes are stored as spaces.
+        WritePrivateProfileString(SectionName, KeyName, Replace(Replace(Replace(TheValue, vbCrLf, " "), vbCr, " "), vbLf, " "), INIPath)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

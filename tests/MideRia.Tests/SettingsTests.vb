@@ -103,17 +103,19 @@ Public Class SettingsTests
                           Dim c = CType(fm, MideRia.frmCustomText)
                           shown = c.txtformcaption.Text
                           c.txtformcaption.Text = "Acme Backup Setup"
+                          c.txtTemp.Text = "Cache folder:" & vbCrLf & "(temporary files)"
                           c.Button1.PerformClick()
                       End Sub
         Ui.Click(f, "btnPromptText")
         Assert.Equal("Remote Backup Setup", shown)
         Assert.Equal("Acme Backup Setup", Ini("rblabel.ini")("FormCaption"))
         Ui.OnDialog = Sub(fm)
-                          shown = CType(fm, MideRia.frmCustomText).txtformcaption.Text
+                          Dim c = CType(fm, MideRia.frmCustomText)
+                          shown = c.txtformcaption.Text & "|" & c.txtTemp.Text
                           fm.Close()
                       End Sub
         Ui.Click(f, "btnPromptText")
-        Assert.Equal("Acme Backup Setup", shown)
+        Assert.Equal("Acme Backup Setup|Cache folder: (temporary files)", shown)
         Ui.Run(Sub() f.Close())
     End Sub
 
