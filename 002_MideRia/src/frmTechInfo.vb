@@ -20,9 +20,11 @@ Public Class frmTechInfo
 
         Else
 
-            ' Save starts disabled; only rtbTechInfo_TextChanged enables it again.
-            btnSave.Enabled = False
             OpenFile()
+            ' Loading the file fires rtbTechInfo_TextChanged, so Save and Undo are turned off after it;
+            ' only the next edit enables them again.
+            btnSave.Enabled = False
+            btnUndoChanges.Enabled = False
         End If
     End Sub
 
@@ -43,6 +45,11 @@ Public Class frmTechInfo
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         On Error Resume Next
         SaveFile()
+        ' A failed save says so and leaves Save and Undo on, with the edits still in the box.
+        If Err.Number <> 0 Then
+            MsgBox("Changes could not be saved: " & Err.Description, MsgBoxStyle.Exclamation, "Error")
+            Exit Sub
+        End If
         ' After saving, the file matches the text box, so Save and Undo stay off until the next
         ' edit.
         btnSave.Enabled = False
@@ -168,8 +175,8 @@ Public Class frmTechInfo
                 MessageBox.Show("Custom Icon 2 does not exist", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
-            ' Copies overwrite in this order; if one throws, the Catch ends the click with no
-            ' message and the earlier files already replaced.
+            ' Copies overwrite in this order; if one throws, the Catch shows the error and the earlier
+            ' files stay replaced.
             System.IO.File.Copy(txtLogo.Text, rbshelpdeskpath & "\logo.bmp", True)
             System.IO.File.Copy(txtBackground.Text, rbshelpdeskpath & "\background.bmp", True)
             System.IO.File.Copy(txtIcon1.Text, rbshelpdeskpath & "\icon1.ico", True)
@@ -178,6 +185,7 @@ Public Class frmTechInfo
             MessageBox.Show("Images replaced successfully.", "Change Images", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Change Images", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

@@ -178,6 +178,12 @@ Public Class BrandingTests
         t.rtbTechInfo.Text = "unsaved"
         Ui.Click(t, "btnUndoChanges")
         Assert.Equal("Call 555-0199", t.rtbTechInfo.Text.TrimEnd())
+        t.rtbTechInfo.Text = "Call 555-0123"
+        Using New FileStream(Path.Combine(Install.Dist, "helpdesk.txt"), FileMode.Open, FileAccess.Read, FileShare.None)
+            Ui.Click(t, "btnSave")
+        End Using
+        Assert.DoesNotContain("Information|Changes saved successfully.", Ui.Messages)
+        Assert.True(t.btnSave.Enabled)
 
         Dim picks = {Picture("logo.bmp", "90x40"), Picture("background.bmp", "90x40"), Picture("icon1.ico", "32x32"), Picture("icon2.ico", "16x16")}
         For Each p In picks.Zip({"btnLogo", "btnBackground", "btnIcon1", "btnIcon2"}, Function(file, button) Tuple.Create(file, button))
