@@ -38,7 +38,7 @@ Public Class frmMoreOptions
         If m_temp <> "" Then
             ' A stored limit of "0" means unlimited, quoted or not. Values up to 1024 are shown as
             ' MB. Larger ones are shown as GB, so 2048 becomes "2.00" GB and 1536 becomes "1.50"
-            ' GB.
+            ' GB; 1500 shows all its decimals, "1.46484375" GB, so Save writes 1500 back.
             If (m_temp = "0" Or m_temp = maxvalue) Then
                 optUnlimited.Checked = True
                 optMaxFileSize.Checked = False
@@ -59,7 +59,7 @@ Public Class frmMoreOptions
                 Else
                     defaultValue = CDbl(m_temp)
                     defaultValue = defaultValue / 1024
-                    txtMaxFileSize.Text = Format(defaultValue, "##.00")
+                    txtMaxFileSize.Text = Format(defaultValue, "##.00########")
                     cmbMBGB.SelectedIndex = 1
                 End If
             End If
@@ -87,7 +87,7 @@ Public Class frmMoreOptions
             Else
                 defaultValue = CDbl(m_temp)
                 defaultValue = defaultValue / 1024
-                txtFreeSpace.Text = Format(defaultValue, "##.00")
+                txtFreeSpace.Text = Format(defaultValue, "##.00########")
                 cmbFreeSpaceMBGB.SelectedIndex = 1
             End If
         Else
