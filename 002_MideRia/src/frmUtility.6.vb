@@ -271,6 +271,7 @@ CodeErr:
     End Function
 
     Private Sub chkUseLocator_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkUseLocator.CheckedChanged
+        On Error GoTo CodeErr
         Dim sRegKey As RegistryKey
         ' The URL is rebuilt from locatoraddress. While bLoading is set, the saved choice is
         ' restored without writing it back to the registry.
@@ -292,6 +293,15 @@ CodeErr:
             End If
 
         End If
+
+CodExit:
+        On Error Resume Next
+        sRegKey.Close()
+        Exit Sub
+
+CodeErr:
+        StdError(Err.Number, Err.Description, Err.Source, "MideRia.chkUseLocator")
+        Resume CodExit
     End Sub
 
     Private Sub btnOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnOK.Click

@@ -97,6 +97,10 @@ Public Class ApplyTests
         Ui.Run(Sub() f.chkUseLocator.Checked = False)
         Assert.Equal("", f.txtURL.Text)
         Assert.Equal("False", reg())
+        ' Without the key the toggle is reported, not thrown out of the event.
+        Registry.LocalMachine.DeleteSubKeyTree(MideRia.frmUtility.REG_UTILITY)
+        Ui.Run(Sub() f.chkUseLocator.Checked = True)
+        Assert.StartsWith("MideRia.chkUseLocator|Error: 91.", Assert.Single(Ui.Messages))
         Ui.Run(Sub() f.Close())
     End Sub
 
