@@ -60,6 +60,8 @@ Public Class frmpackages
         'save to registry
         key = Registry.LocalMachine.OpenSubKey(REG_UTILITY, True)
         key.SetValue("Editions", sEds)
+        If Err.Number <> 0 Then frmUtility.StdError(Err.Number, Err.Description, Err.Source, "MideRia.frmpackages")
+        key.Close()
 
         Me.Close()
     End Sub

@@ -98,6 +98,16 @@ Public Class InstallerTests
     End Sub
 
     <Fact>
+    Public Sub EditionsNotSavedAreReported()
+        Install.Fresh()
+        Registry.LocalMachine.DeleteSubKeyTree(MideRia.frmUtility.REG_UTILITY)
+        Dim p As New MideRia.frmpackages
+        Ui.Run(Sub() p.Show())
+        Ui.Click(p, "Button1")
+        Assert.StartsWith("MideRia.frmpackages|Error: 91.", Assert.Single(Ui.Messages))
+    End Sub
+
+    <Fact>
     Public Sub WebAgentNeedsTheServerAndPacksItsConfiguration()
         Install.Fresh()
         Dim f = Install.OpenMain()
