@@ -128,6 +128,7 @@ L1:
         gDBType = RBSSettingRK.GetValue("DBType", "0")
         programfolder = RBSSettingRK.GetValue("ProgramFolder")
         gLocalIP = RBSSettingRK.GetValue("LocalIP")
+        If Err.Number <> 0 Then StdError(Err.Number, Err.Description, Err.Source, "MideRia.frmUtility.LoadRegValues")
 
     End Function
 

@@ -48,6 +48,15 @@ Public Class LoadTests
     End Sub
 
     <Fact>
+    Public Sub MissingUtilityKeyIsReported()
+        Install.Fresh()
+        Registry.LocalMachine.DeleteSubKeyTree(MideRia.frmUtility.REG_UTILITY)
+        Dim f = Install.OpenMain()
+        Assert.Contains(Ui.Messages, Function(m) m.StartsWith("MideRia.frmUtility.LoadRegValues|Error: 91."))
+        Ui.Run(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub ChangeDirectoryWritesDBPathAndCloses()
         Install.Fresh()
         Dim other = Path.Combine(Install.Home, "dist2")
