@@ -51,6 +51,7 @@ Partial Public Class frmUtility
                 MideRiaRK = Registry.LocalMachine.OpenSubKey(REG_UTILITY, True)
 
                 MideRiaRK.SetValue("DBPath", Me.txtCurDir.Text)
+                MideRiaRK.Close()
                 If MsgBox(DBChangeInfo, MsgBoxStyle.OkOnly, "Change Default Directory") = MsgBoxResult.Ok Then
                     Me.Close()
                 End If
