@@ -226,6 +226,7 @@ L1:
             'Account information mods:
             If Not IsDBNull(rs.Fields("Authentication").Value) Then
                 lID = AccountIDByAuthCode(DecryptString(rs.Fields("Authentication").Value))
+                If lID = 0 Then GoTo L0 'no such account or the lookup failed: reported once, not per combo item
 
                 sAcctAuthKey = StripNulls(DecryptString(rs.Fields("Authentication").Value))
                 sAccount = cmbAccountGroup.Items(iCtr)

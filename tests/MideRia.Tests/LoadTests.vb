@@ -41,8 +41,8 @@ Public Class LoadTests
                       End Sub
         MideRia.mainModule.f1 = New MideRia.frmUtility
         Ui.Run(Sub() MideRia.mainModule.main({"gunlock", "0000000000000000000000000000"}))
-        ' Once for each account group tried; no other message.
-        Assert.All(Ui.Messages, Sub(m) Assert.StartsWith("Account Group Mismatch|Invalid Account Group encountered.", m))
+        ' Once, whatever the number of account groups; no other message.
+        Assert.StartsWith("Account Group Mismatch|Invalid Account Group encountered.", Assert.Single(Ui.Messages))
         Assert.Contains("NOPE-0000", Ui.Messages(0))
         Assert.False(shown)
     End Sub
