@@ -51,6 +51,7 @@ Partial Public Class frmUtility
                 MideRiaRK = Registry.LocalMachine.OpenSubKey(REG_UTILITY, True)
 
                 MideRiaRK.SetValue("DBPath", Me.txtCurDir.Text)
+                MideRiaRK.Close()
                 If MsgBox(DBChangeInfo, MsgBoxStyle.OkOnly, "Change Default Directory") = MsgBoxResult.Ok Then
                     Me.Close()
                 End If
@@ -128,6 +129,7 @@ L1:
         gDBType = RBSSettingRK.GetValue("DBType", "0")
         programfolder = RBSSettingRK.GetValue("ProgramFolder")
         gLocalIP = RBSSettingRK.GetValue("LocalIP")
+        If Err.Number <> 0 Then StdError(Err.Number, Err.Description, Err.Source, "MideRia.frmUtility.LoadRegValues")
 
     End Function
 
@@ -224,6 +226,7 @@ L1:
             'Account information mods:
             If Not IsDBNull(rs.Fields("Authentication").Value) Then
                 lID = AccountIDByAuthCode(DecryptString(rs.Fields("Authentication").Value))
+                If lID = 0 Then GoTo L0 'no such account or the lookup failed: reported once, not per combo item
 
                 sAcctAuthKey = StripNulls(DecryptString(rs.Fields("Authentication").Value))
                 sAccount = cmbAccountGroup.Items(iCtr)
