@@ -6,10 +6,9 @@ Public Class frmAgents
     Private configfile As String
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
         FolderBrowserDialog1.RootFolder = Environment.SpecialFolder.Desktop
-        FolderBrowserDialog1.ShowDialog()
-        ' The dialog result is not checked, so on cancel the box takes whatever SelectedPath still
-        ' holds.
-        txtDest.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            txtDest.Text = FolderBrowserDialog1.SelectedPath
+        End If
     End Sub
     Private Sub btnBrowseIcon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseIcon.Click
         ofd.ShowDialog()
@@ -56,8 +55,8 @@ Public Class frmAgents
         WritePrivateProfileString(SectionName, KeyName, TheValue, INIPath)
     End Sub
     Private Sub btnBuildWeb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuildWeb.Click
-        ' Any failing statement is skipped and execution continues, so a failed delete or copy
-        ' does not stop the build. Only the Zip result is reported.
+        ' Any failing statement is skipped and execution continues, so a failed icon copy does
+        ' not stop the build. A failed replace of the output file and the Zip result are reported.
         On Error Resume Next
         Dim ok As Boolean
         Dim pZipFilename, pIconPath, pDefaultIconPath As String
@@ -99,11 +98,11 @@ Public Class frmAgents
         End If
 
 
-        ' Makes the name end in ".exe" and adds "-setup" when it is absent. "agent" and
-        ' "agent.exe" both become "agent-setup.exe", and "agent-setup.exe" is kept. The Else
-        ' branch treats the last four characters as ".exe".
-        If InStr(txtExeFilename.Text, ".exe") = 0 Then
-            If InStr(txtExeFilename.Text, "-setup") = 0 Then
+        ' Makes the name end in ".exe" and adds "-setup" when it is absent, in any letter case.
+        ' "agent" and "agent.EXE" both become "agent-setup.exe", and "agent-setup.exe" is kept.
+        ' The Else branch treats the last four characters as ".exe".
+        If InStr(txtExeFilename.Text, ".exe", CompareMethod.Text) = 0 Then
+            If InStr(txtExeFilename.Text, "-setup", CompareMethod.Text) = 0 Then
                 txtExeFilename.Text = txtExeFilename.Text & "-setup.exe"
             Else
                 txtExeFilename.Text = txtExeFilename.Text & ".exe"
@@ -111,7 +110,7 @@ Public Class frmAgents
         Else
             Dim tstr As String
             tstr = Microsoft.VisualBasic.Left(txtExeFilename.Text, Len(txtExeFilename.Text) - 4)
-            If InStr(txtExeFilename.Text, "-setup") = 0 Then
+            If InStr(txtExeFilename.Text, "-setup", CompareMethod.Text) = 0 Then
                 txtExeFilename.Text = tstr & "-setup.exe"
             Else
                 txtExeFilename.Text = tstr & ".exe"
@@ -123,6 +122,10 @@ Public Class frmAgents
         If System.IO.File.Exists(pZipFilename) Then
             If MsgBox("Destination file already exists. Do you wish to replace this existing file?", MsgBoxStyle.YesNo, "Replace File?") = MsgBoxResult.Yes Then
                 System.IO.File.Delete(pZipFilename)
+                If System.IO.File.Exists(pZipFilename) Then
+                    MsgBox(Microsoft.VisualBasic.Err.Description, MsgBoxStyle.OkOnly, "Replace File?")
+                    Exit Sub
+                End If
             Else
                 Exit Sub
             End If
@@ -179,10 +182,13 @@ Public Class frmAgents
         newXceedZip.SfxInstallMode = True
 
         Cursor.Current = Cursors.WaitCursor
+        Microsoft.VisualBasic.Err.Clear()
         err = newXceedZip.Zip()
         Cursor.Current = Cursors.Default
 
-        If err = 0 Then
+        If Microsoft.VisualBasic.Err.Number <> 0 Then
+            MsgBox(Microsoft.VisualBasic.Err.Description)
+        ElseIf err = 0 Then
             ' After a successful build the file is removed, so the next Load falls back to
             ' Globals.RBSURL and Globals.RBSPORT. After a failure it stays.
             If System.IO.File.Exists(configfile) Then System.IO.File.Delete(configfile)
@@ -223,8 +229,9 @@ Public Class frmAgents
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         FolderBrowserDialog1.RootFolder = Environment.SpecialFolder.Desktop
-        FolderBrowserDialog1.ShowDialog()
-        DRDestination.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            DRDestination.Text = FolderBrowserDialog1.SelectedPath
+        End If
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -258,8 +265,8 @@ Public Class frmAgents
         End If
 
 
-        If InStr(DREXEName.Text, ".exe") = 0 Then
-            If InStr(DREXEName.Text, "-setup") = 0 Then
+        If InStr(DREXEName.Text, ".exe", CompareMethod.Text) = 0 Then
+            If InStr(DREXEName.Text, "-setup", CompareMethod.Text) = 0 Then
                 DREXEName.Text = DREXEName.Text & "-setup.exe"
             Else
                 DREXEName.Text = DREXEName.Text & ".exe"
@@ -267,7 +274,7 @@ Public Class frmAgents
         Else
             Dim tstr As String
             tstr = Microsoft.VisualBasic.Left(DREXEName.Text, Len(DREXEName.Text) - 4)
-            If InStr(DREXEName.Text, "-setup") = 0 Then
+            If InStr(DREXEName.Text, "-setup", CompareMethod.Text) = 0 Then
                 DREXEName.Text = tstr & "-setup.exe"
             Else
                 DREXEName.Text = tstr & ".exe"
@@ -278,6 +285,10 @@ Public Class frmAgents
         If System.IO.File.Exists(pZipFilename) Then
             If MsgBox("Destination file already exists. Do you wish to replace this existing file?", MsgBoxStyle.YesNo, "Replace File?") = MsgBoxResult.Yes Then
                 System.IO.File.Delete(pZipFilename)
+                If System.IO.File.Exists(pZipFilename) Then
+                    MsgBox(Microsoft.VisualBasic.Err.Description, MsgBoxStyle.OkOnly, "Replace File?")
+                    Exit Sub
+                End If
             Else
                 Exit Sub
             End If
@@ -323,10 +334,13 @@ Public Class frmAgents
         newXceedZip.SfxInstallMode = True
 
         Cursor.Current = Cursors.WaitCursor
+        Microsoft.VisualBasic.Err.Clear()
         err = newXceedZip.Zip()
         Cursor.Current = Cursors.Default
 
-        If err = 0 Then
+        If Microsoft.VisualBasic.Err.Number <> 0 Then
+            MsgBox(Microsoft.VisualBasic.Err.Description)
+        ElseIf err = 0 Then
             MsgBox("Disk Restore Agent Executable created successfully.")
         Else
             MsgBox(newXceedZip.GetErrorDescription(newXceedZip.xvtError, err))
