@@ -61,8 +61,7 @@ Public Class frmEstimator
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         On Error Resume Next
 
-        OpenFileDialog1.ShowDialog()
-        If OpenFileDialog1.FileName <> "" And OpenFileDialog1.FileName <> strLogoPath Then
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK And OpenFileDialog1.FileName <> "" And OpenFileDialog1.FileName <> strLogoPath Then
             txtLogoPath.Text = OpenFileDialog1.FileName
 
         Else
@@ -77,6 +76,10 @@ Public Class frmEstimator
                 ' Overwrites the logo inside the Estimator folder, which is the folder the build
                 ' zips from.
                 System.IO.File.Copy(txtLogoPath.Text, strLogoPath, True)
+                If Err.Number <> 0 Then
+                    MsgBox("Error - " & Err.Number & ". Description - " & Err.Description, , "Replace Logo")
+                    txtLogoPath.Text = strLogoPath
+                End If
             End If
         Else
             MsgBox("Filename Mismatch. Make sure the filename for customization files remain the same.", , "Filename Invalid")
@@ -178,9 +181,9 @@ Public Class frmEstimator
         End If
 
 
-        ' The exe may not be written into the folder it packs. The check is an exact string match,
-        ' so the same folder with a trailing backslash passes.
-        If txtDestination.Text = "" Or txtDestination.Text = EstimatorDirPath Then
+        ' The exe may not be written into the folder it packs. The check ignores letter case and a
+        ' trailing backslash.
+        If txtDestination.Text = "" Or StrComp(AppendBS(txtDestination.Text), AppendBS(EstimatorDirPath), CompareMethod.Text) = 0 Then
             MsgBox("Invalid Entry. Please specify a valid Destination Folder.", , "Validate Entries")
             Exit Sub
         End If
@@ -197,18 +200,23 @@ Public Class frmEstimator
         End If
 
         exe = txtExeName.Text
-        ' "Setup" becomes "Setup.exe". Any name containing ".exe" anywhere, such as "a.exe.old",
-        ' gets no suffix.
-        If InStr(exe, ".exe") = 0 Then
+        ' "Setup" becomes "Setup.exe". Any name containing ".exe" in any letter case anywhere, such
+        ' as "a.exe.old" or "Setup.EXE", gets no suffix.
+        If InStr(exe, ".exe", CompareMethod.Text) = 0 Then
             exe = exe & ".exe"
         End If
         exeFullPath = AppendBS(txtDestination.Text) & exe
 
-        ' An existing output file is deleted only after the user agrees. Declining restores the
-        ' cursor and stops.
+        ' An existing output file is deleted only after the user agrees. Declining, or a delete
+        ' that fails, restores the cursor and stops.
         If IO.File.Exists(exeFullPath) Then
             If MsgBox("Destination file already exists. Do you wish to replace this existing file?", MsgBoxStyle.YesNo, "Replace File?") = MsgBoxResult.Yes Then
                 System.IO.File.Delete(exeFullPath)
+                If IO.File.Exists(exeFullPath) Then
+                    Cursor.Current = Cursors.Default
+                    MsgBox(Err.Description, , "Replace File?")
+                    Exit Sub
+                End If
             Else
                 Cursor.Current = Cursors.Default
                 Exit Sub
@@ -249,11 +257,14 @@ Public Class frmEstimator
         XceedEstimator.SfxExecuteAfter = XceedEstimator.SfxExecuteAfter & exec & "|" & vbCrLf
         XceedEstimator.SfxDefaultUnzipToFolder = "%p\" & AppendBS(sfxCaption)
 
+        Err.Clear()
         ZipError = XceedEstimator.Zip()
 
         Cursor.Current = Cursors.Default
 
-        If ZipError = XceedZipLib.xcdError.xerSuccess Then
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.SystemModal)
+        ElseIf ZipError = XceedZipLib.xcdError.xerSuccess Then
             MsgBox("Self-extracting Executable created successfully.", MsgBoxStyle.SystemModal)
         Else
             Cursor.Current = Cursors.Default
@@ -267,7 +278,8 @@ Public Class frmEstimator
         On Error Resume Next
 
         FolderBrowserDialog1.RootFolder = Environment.SpecialFolder.Desktop
-        FolderBrowserDialog1.ShowDialog()
-        txtDestination.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            txtDestination.Text = FolderBrowserDialog1.SelectedPath
+        End If
     End Sub
 End Class
