@@ -731,7 +731,7 @@ CodeErr:
                             bGood = CopyFiles()
                             FileCopy(ServerFile, OnlineInstallerFile)
 
-                            If FileDateTime(ServerFile) = FileDateTime(OnlineInstallerFile) Then
+                            If bGood AndAlso FileDateTime(ServerFile) = FileDateTime(OnlineInstallerFile) Then
                                 MsgBox("Catalog Database and Customization Files copied to OnlineInstaller", MsgBoxStyle.Information, "Copied Successfully")
                             Else
                                 MsgBox("Files Don't match, please check and if necessary ..." & vbCrLf & vbCrLf & _

@@ -41,6 +41,17 @@ Public Class ApplyTests
     End Sub
 
     <Fact>
+    Public Sub ApplyWithAFileMissingSaysTheCopyToOnlineInstallerFailed()
+        Install.Fresh()
+        Dim f = Install.OpenMain()
+        File.Delete(Path.Combine(Install.Dist, "rbclient.exe"))
+        Apply(f, "Yes", "OK", "Yes", "OK")
+        Assert.StartsWith("Copy Exception|", Ui.Messages.Last())
+        Assert.True(File.Exists(Path.Combine(Install.Home, "Web", "OnlineInstaller", "clsetup.ini")))   ' the other files are still copied
+        Ui.Run(Sub() f.Close())
+    End Sub
+
+    <Fact>
     Public Sub ApplyRefusesBlankServerAddress()
         Install.Fresh()
         Dim before = Install.Catalog("SELECT ServerURL FROM Preferences")

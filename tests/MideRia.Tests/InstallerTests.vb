@@ -122,19 +122,6 @@ Public Class InstallerTests
     End Sub
 
     <Fact>
-    Public Sub OnlineInstallerCopyReportsAMissingFile()
-        Install.Fresh()
-        Dim f = Install.OpenMain()
-        Try
-            File.Delete(Path.Combine(Dist, "rcap.ini"))
-            Assert.False(CBool(Ui.Invoke(f, "CopyFiles")))
-            Assert.True(File.Exists(Path.Combine(Home, "Web", "OnlineInstaller", "clsetup.ini")))   ' the other files are still copied
-        Finally
-            Ui.Run(Sub() f.Dispose())
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub EditionsNotSavedAreReported()
         Install.Fresh()
         Registry.LocalMachine.DeleteSubKeyTree(MideRia.frmUtility.REG_UTILITY)
