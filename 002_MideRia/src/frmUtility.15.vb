@@ -188,8 +188,12 @@ Partial Public Class frmUtility
                     If AllowZeroLength = True Then
                         If Not pFip.AllowZeroLength Then
                             pFip.AllowZeroLength = True
+                            ' The field is already in the table, so an error from appending it
+                            ' again is passed over, as before; other errors still go to L2.
+                            On Error Resume Next
                             pTbd.Fields.Append(pFip)
                             pTbd.Fields.Refresh()
+                            On Error GoTo L2
                         End If
                     End If
                     createFieldsCatalog = True
