@@ -43,7 +43,8 @@ Public Class frmCustomText
 
     Private Sub INIWrite(ByVal INIPath As String, ByVal SectionName As String, ByVal KeyName As String, ByVal TheValue As String)
         ' An INI value ends at its line, so line breaks typed or pasted into the boxes are stored as spaces.
-        WritePrivateProfileString(SectionName, KeyName, Replace(Replace(Replace(TheValue, vbCrLf, " "), vbCr, " "), vbLf, " "), INIPath)
+        ' An empty box is written as an empty value, not passed on as Nothing, which would delete the key.
+        WritePrivateProfileString(SectionName, KeyName, TheValue.Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " "), INIPath)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

@@ -106,11 +106,13 @@ Public Class SettingsTests
                           shown = c.txtformcaption.Text
                           c.txtformcaption.Text = "Acme Backup Setup"
                           c.txtTemp.Text = "Cache folder:" & vbCrLf & "(temporary files)"
+                          c.txtBit.Text = ""
                           c.Button1.PerformClick()
                       End Sub
         Ui.Click(f, "btnPromptText")
         Assert.Equal("Remote Backup Setup", shown)
         Assert.Equal("Acme Backup Setup", Ini("rblabel.ini")("FormCaption"))
+        Assert.Equal("", Ini("rblabel.ini")("Bit"))
         Ui.OnDialog = Sub(fm)
                           Dim c = CType(fm, MideRia.frmCustomText)
                           shown = c.txtformcaption.Text & "|" & c.txtTemp.Text
