@@ -565,14 +565,17 @@ ErrorHandler:
 			pic.Image = ImageList2.Images.Item(0)
 		End If
 		' Icon 1 must measure 32x32 and icons 2 to 4 must measure 16x16. Any other number skips
-		' the size check and returns True.
+		' the size check and returns True. The shell's small icon above is 16x16 whatever the file
+		' holds, so the chosen file is measured itself, at its image nearest the size asked for.
 		Select Case iconnumber
 			Case 1
+				fico = New System.Drawing.Icon(path, iconX, iconY)
 				If fico.Height <> iconY Or fico.Width <> iconX Then
 					CheckIcon = False
 					Exit Function
 				End If
 			Case 2, 3, 4
+				fico = New System.Drawing.Icon(path, iHSize, rbsmall)
 				If fico.Height <> rbsmall Or fico.Width <> iHSize Then
 					CheckIcon = False
 					Exit Function
