@@ -110,18 +110,18 @@ L1:
         Dim RBSSettingRK As RegistryKey
         Dim RBSINSTALLRK As RegistryKey
 
-        MideRiaRK = Registry.LocalMachine.OpenSubKey(REG_UTILITY, True)
+        MideRiaRK = Registry.LocalMachine.OpenSubKey(REG_UTILITY)
         setdbpath = MideRiaRK.GetValue("DBPath")
         guselocator = MideRiaRK.GetValue("chklocator", "False")
         gEdition = MideRiaRK.GetValue("Editions", "111")
-        RBSINSTALLRK = Registry.LocalMachine.OpenSubKey(REG_INSTALL, True)
+        RBSINSTALLRK = Registry.LocalMachine.OpenSubKey(REG_INSTALL)
         sServerPort = RBSINSTALLRK.GetValue("Port", "21")
         locatoraddress = RBSINSTALLRK.GetValue("Locator", "")
         txtport.Text = sServerPort
         'initialize the RBSPORT variable with this value
         RBSPORT = sServerPort
 
-        RBSSettingRK = Registry.LocalMachine.OpenSubKey(REG_SETTINGS, True)
+        RBSSettingRK = Registry.LocalMachine.OpenSubKey(REG_SETTINGS)
         ServerDBName = RBSSettingRK.GetValue("DBName")
         gDSName = RBSSettingRK.GetValue("DSName")
         gDBUser = RBSSettingRK.GetValue("DBUser")
