@@ -227,14 +227,15 @@ Partial Public Class frmUtility
         Return INIRead(INIPath, Nothing, Nothing, "")
     End Function
 
-    Public Sub INIWrite(ByVal INIPath As String, ByVal SectionName As String, ByVal KeyName As String, ByVal TheValue As String)
+    Public Function INIWrite(ByVal INIPath As String, ByVal SectionName As String, ByVal KeyName As String, ByVal TheValue As String) As Boolean
         'INI INI Write procedure, KeyName updates a [SectionName] on a INI file 
         'SectionName = the section where the Key should be written (e.g. [DBMaint5a4])
         'KeyName = the Key that will be written (e.g. [VersionCheck]
         'TheValue =  the Key value depending on the specified KeyName
+        'Returns False when the write failed.
 
-        WritePrivateProfileString(SectionName, KeyName, TheValue, INIPath)
-    End Sub
+        INIWrite = (WritePrivateProfileString(SectionName, KeyName, TheValue, INIPath) <> 0)
+    End Function
 
     Public Sub INIDelete(ByVal INIPath As String, ByVal SectionName As String, ByVal KeyName As String)
         Dim fNoSectionKey As String = Nothing

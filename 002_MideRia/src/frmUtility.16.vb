@@ -312,13 +312,13 @@ ErrorHandler1:
 					' There are already exclusions in the backup.ini file
 					resp = MsgBox("Wildcard File Exclusions already exist. Do you wish to replace them?", vbYesNo, "Replace?")
 					If resp = vbYes Then
-						INIWrite(gRBackupINI, "Exclusions", "WildcardFiles", data)
+						If Not INIWrite(gRBackupINI, "Exclusions", "WildcardFiles", data) Then Exit Function
 					Else
 						Exit Function
 					End If
 				Else
 					'Add new value = Yes
-					INIWrite(gRBackupINI, "Exclusions", "WildcardFiles", data)
+					If Not INIWrite(gRBackupINI, "Exclusions", "WildcardFiles", data) Then Exit Function
 				End If
 
 			Case 2 'processing wildcard folders
@@ -330,13 +330,13 @@ ErrorHandler1:
 					' There are already exclusions in the backup.ini file
 					resp = MsgBox("Wildcard Folder Exclusions already exist. Do you wish to replace them?", vbYesNo, "Replace?")
 					If resp = vbYes Then
-						INIWrite(gRBackupINI, "Exclusions", "WildcardFolders", data)
+						If Not INIWrite(gRBackupINI, "Exclusions", "WildcardFolders", data) Then Exit Function
 					Else
 						Exit Function
 					End If
 				Else
 					'Add new value = Yes
-					INIWrite(gRBackupINI, "Exclusions", "WildcardFolders", data)
+					If Not INIWrite(gRBackupINI, "Exclusions", "WildcardFolders", data) Then Exit Function
 				End If
 
 			Case 3 'processing Virtual items
@@ -348,18 +348,19 @@ ErrorHandler1:
 					' There are already exclusions in the backup.ini file
 					resp = MsgBox("Virtual Exclusions already exist. Do you wish to replace them?", vbYesNo, "Replace?")
 					If resp = vbYes Then
-						INIWrite(gRBackupINI, "Exclusions", "VirtualFolders", data)
+						If Not INIWrite(gRBackupINI, "Exclusions", "VirtualFolders", data) Then Exit Function
 					Else
 						Exit Function
 					End If
 				Else
 					'Add new value = Yes
-					INIWrite(gRBackupINI, "Exclusions", "VirtualFolders", data)
+					If Not INIWrite(gRBackupINI, "Exclusions", "VirtualFolders", data) Then Exit Function
 				End If
 
 		End Select
 
-        ' A declined replacement has left with False above; an error resumed past gives False too.
+        ' A declined replacement or a failed write has left with False above; an error resumed past
+        ' gives False too.
         AddExclusionsToINI = (Err.Number = 0)
     End Function
 

@@ -40,6 +40,13 @@ Public Class ExclusionsTests
             Assert.Contains("WildcardFiles=~*;*.tmp", ini)
             Assert.DoesNotContain("WildcardFolders", ini)
             Assert.Contains("VirtualFolders=1010000", ini)
+
+            ' A default that cannot be written is not reported as updated.
+            MideRia.frmUtility.gRBackupINI = Path.Combine(Install.Home, "missing", "rbackup.ini")
+            Ui.Run(Sub() f.VirtualExclusionsList.SetItemChecked(4, True))
+            Ui.Answers = New Queue(Of String)({"Yes"})
+            Ui.Click(f, "btnVirtualUpdate")
+            Assert.Equal("Update|The defaults were not changed.", Ui.Messages.Last())
         Finally
             Ui.Run(Sub() f.Dispose())
         End Try
