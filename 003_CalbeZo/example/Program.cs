@@ -2,7 +2,7 @@ using System;
 
 namespace CalbeZoExample
 {
-    // The library's example (C1): a caller creates GarleVik.GarleVikClass.
+    // The library's example: a caller creates GarleVik.GarleVikClass.
     public static class Program
     {
         public static void Main()

@@ -7,6 +7,6 @@ namespace CalbeZo
     /// </summary>
     internal class clsproperty
     {
-        System.Globalization.CultureInfo cinfo;
+        CultureInfo cinfo;
     }
 }
