@@ -56,7 +56,7 @@ namespace EscrowCheck
         public static void GetRootFolders()
         {
             ADODB.Connection adoConn = new ADODB.Connection();
-            ADODB.Recordset adoRSCoinUser = null;
+            ADODB.Recordset adoRSFTPUser = null;
             bool isOpen = false;
             try
             {
@@ -66,18 +66,18 @@ namespace EscrowCheck
                 string strRootName = null;
 
 
-                adoRSCoinUser = ADORecordSet(adoConn, "SELECT RootDirectory FROM FTPUSers");
-                while (adoRSCoinUser.EOF == false)
+                adoRSFTPUser = ADORecordSet(adoConn, "SELECT RootDirectory FROM FTPUSers");
+                while (adoRSFTPUser.EOF == false)
                 {
-                    strRootName = (string)adoRSCoinUser.Fields[0].Value;
+                    strRootName = (string)adoRSFTPUser.Fields[0].Value;
                     arrRoot.Add(strRootName);
                    
-                    adoRSCoinUser.MoveNext();
+                    adoRSFTPUser.MoveNext();
 
                 }
                 //Close Recordset and Connection
                 
-                adoRSCoinUser.Close();
+                adoRSFTPUser.Close();
                 adoConn.Close();
                 isOpen = false;
 
@@ -97,9 +97,9 @@ namespace EscrowCheck
                 Console.Error.WriteLine(ex.Message);
                 if (isOpen)
                 {
-                    if (adoRSCoinUser != null)
+                    if (adoRSFTPUser != null)
                     {
-                        adoRSCoinUser.Close();
+                        adoRSFTPUser.Close();
                     }
                     adoConn.Close();
                 }
@@ -242,11 +242,9 @@ namespace EscrowCheck
             byte[] EncoutBytes = null;
             byte[] outbyts = null;
             int lenK = 0;
-            int paddingCt = 0;
             try
             {
 
-                string k1 = CryptoSysAPI.Cnv.ToHex("<BLOWFISH_KEY>");
                 KeyBytes = System.Text.Encoding.ASCII.GetBytes("<BLOWFISH_KEY>");
 
                 FileStream fs = new FileStream(strInputFile, FileMode.Open, FileAccess.Read);
@@ -261,7 +259,6 @@ namespace EscrowCheck
                 while (lenK % 8 != 0)
                 {
                     lenK = 1 + lenK;
-                    paddingCt++;
                 }
                 EncoutBytes = new byte[lenK];
                 Array.Copy(text, EncoutBytes, text.Length);
@@ -300,14 +297,11 @@ namespace EscrowCheck
             byte[] inBytes = null;
             byte[] outbyts = null;
             int lenK = 0;
-            int paddingCt = 0;
            
             try
             {
                 strNew = strNInput.Replace("--- Escrow Information ---", "--- Escrow Information --- (10.0)");
                 
-                string k1 = CryptoSysAPI.Cnv.ToHex("<BLOWFISH_KEY_PREFIX>");
-                string k = CryptoSysAPI.Cnv.ToHex(strNew);
 
                 KeyBytes = System.Text.Encoding.UTF8.GetBytes("<BLOWFISH_KEY>");
                 inBytes =  System.Text.Encoding.UTF8.GetBytes(strNew);
@@ -316,7 +310,6 @@ namespace EscrowCheck
                 while (lenK % 8 != 0)
                 {
                     lenK = 1 + lenK;
-                    paddingCt++;
                 }
                 plainbyts = new byte[lenK];
                 Array.Copy(inBytes, plainbyts, inBytes.Length);
@@ -327,7 +320,7 @@ namespace EscrowCheck
                     // The new form is written beside the old file first, so a failed write leaves the old file in place.
                     string strTemp = strFile + ".tmp";
                     FileStream fs = new FileStream(strTemp, FileMode.Create, FileAccess.Write);
-                    fs.Write(outbyts, 0, Convert.ToInt32(outbyts.Length));
+                    fs.Write(outbyts, 0, outbyts.Length);
                     fs.Close();
                     if (File.Exists(strFile))
                     {

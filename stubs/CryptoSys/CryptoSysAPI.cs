@@ -1,20 +1,12 @@
-// Stands in for CryptoSysAPI (CryptoSys API .NET, a commercial library): only Cnv.ToHex, Blowfish.Encrypt/Decrypt
-// and Mode.ECB, as EscrowCheck calls them. The Blowfish cipher is BouncyCastle's.
+// Stands in for CryptoSysAPI (CryptoSys API .NET, a commercial library): only Blowfish.Encrypt/Decrypt and Mode.ECB,
+// as EscrowCheck calls them. The Blowfish cipher is BouncyCastle's.
 using System;
-using System.Text;
 using Org.BouncyCastle.Crypto.Engines;
 using Org.BouncyCastle.Crypto.Parameters;
 
 namespace CryptoSysAPI
 {
     public enum Mode { ECB = 0 }
-
-    public static class Cnv
-    {
-        // Hex of the string's 8-bit (ANSI) characters.
-        public static string ToHex(string s) =>
-            BitConverter.ToString(Encoding.GetEncoding("iso-8859-1").GetBytes(s)).Replace("-", "");
-    }
 
     public static class Blowfish
     {

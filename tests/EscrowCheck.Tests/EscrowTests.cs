@@ -53,7 +53,7 @@ public class EscrowTests
     static string ReadNew(string file) => Encoding.UTF8.GetString(Blowfish(false, File.ReadAllBytes(file))).TrimEnd('\0');
 
     [Fact]
-    public void E1_OldFilesAreRewrittenInBlowfishForm_NewOnesLeftAlone()
+    public void OldFilesAreRewrittenInBlowfishForm_NewOnesLeftAlone()
     {
         var dir = NewDir();
         WriteOld(Path.Combine(dir, "escrow.txt"), Text);
@@ -74,7 +74,7 @@ public class EscrowTests
     }
 
     [Fact]
-    public void E2_RootFoldersFromRegistryAndDsnAreConverted_MissingOnePassedOver()
+    public void RootFoldersFromRegistryAndDsnAreConverted_MissingOnePassedOver()
     {
         var dir = NewDir();
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(dir, "registry"));
