@@ -1,4 +1,4 @@
-' Jobs M3 (Apply and OK), M4 (server locator) and M14 (task-scheduler logon), run from the main window.
+' Apply and OK, the server locator and the task-scheduler logon, run from the main window.
 Imports Microsoft.Win32
 
 Public Class ApplyTests

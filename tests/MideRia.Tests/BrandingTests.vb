@@ -1,4 +1,4 @@
-' Jobs M10 (branding), M11 (licence agreement) and M17 (help desk).
+' Branding, the licence agreement and the help desk.
 Public Class BrandingTests
     Public Sub New()
         Install.Fresh()

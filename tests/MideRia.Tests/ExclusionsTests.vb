@@ -1,4 +1,4 @@
-' Exclusions (M8) and auto-select file types (M9) of a backup set.
+' Exclusions and auto-select file types of a backup set.
 Public Class ExclusionsTests
     Private Shared Function Wildcards(ByVal setId As Integer) As List(Of String)
         Return Install.Catalog("SELECT FileName FROM BackupSet WHERE FilePath = 'WILDCARDS' AND SetNameID = " & setId & " ORDER BY FileName")

@@ -1,5 +1,5 @@
-' Building installers: the client installer on disk and as one .exe per edition (M15), the restore
-' agents (M16), the estimator (M18) and an EXE's icon (M19).
+' Building installers: the client installer on disk and as one .exe per edition, the restore
+' agents, the estimator and an EXE's icon.
 Imports Microsoft.Win32
 
 Public Class InstallerTests

@@ -1,4 +1,4 @@
-' M1 (load a client distribution), M2 (change the distribution folder), M20 (cancel and close).
+' Loading a client distribution, changing the distribution folder, cancel and close.
 Imports Microsoft.Win32
 
 Public Class LoadTests

@@ -1,4 +1,4 @@
-' Job M5 (Client Locks tab and Preferences.HowHeard) and the rule that merges the lock code with the
+' The Client Locks tab (Preferences.HowHeard) and the rule that merges the lock code with the
 ' server lock on Apply.
 Public Class LocksTests
     <Fact>

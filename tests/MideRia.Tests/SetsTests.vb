@@ -1,4 +1,4 @@
-' Backup sets (M6) and their schedule, roll-forward, purge and quota (M7), on the Backup Sets tab.
+' Backup sets and their schedule, roll-forward, purge and quota, on the Backup Sets tab.
 Public Class SetsTests
     <Fact>
     Public Sub SwitchNewDeleteAndSaveSet()

@@ -1,5 +1,5 @@
-' Settings in rbackup.reg / rbackup.ini / rblabel.ini (M1 settings part, M7 Make Default, M3 SaveBackupOptions,
-' M12 prompt text, M13 more options) and the legacy Carrick-form catalog value.
+' Settings in rbackup.reg / rbackup.ini / rblabel.ini (loading, Make Default, SaveBackupOptions, prompt text,
+' more options) and the legacy Carrick-form catalog value.
 Imports System.Text.RegularExpressions
 
 Public Class SettingsTests
