@@ -398,7 +398,7 @@ errhandler:
 
         Dim fi, fx, db As String
         Dim col As Collection
-        Dim colAllList As Collection
+        Dim colExcluded As Collection
         Dim oExt As cExt
         Dim bValue As Boolean
 
@@ -430,7 +430,7 @@ errhandler:
         ' rows removed by DelExtensions gone and only part of the new rows written.
         rs.Open("SELECT * FROM BackupSet", dbconnection, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         col = GetIncludeItems()
-        colAllList = GetExcludedItems()
+        colExcluded = GetExcludedItems()
 
         FileOpen(1, fi, OpenMode.Output)
         Dim i As Integer
@@ -455,9 +455,9 @@ errhandler:
         FileClose(1)
 
         FileOpen(2, fx, OpenMode.Output)
-        For i = 1 To colAllList.Count
+        For i = 1 To colExcluded.Count
             oExt = New cExt
-            oExt = colAllList.Item(i)
+            oExt = colExcluded.Item(i)
 
             PrintLine(2, oExt.Key)
 

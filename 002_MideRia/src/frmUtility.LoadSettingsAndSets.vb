@@ -16,50 +16,50 @@ Partial Public Class frmUtility
         txtTempPath.Text = strTempPath
         txtBitRefPath.Text = strBitRefPath
 #Region "Advanced Backup Settings"
-        Dim strxmlPath As String
-        Dim strCompression, strcaption0, strcaption1, strcaption2, strcurl0, strcurl1, strcurl2 As String
-        Dim qx, tx As String
+        Dim strValue As String
+        Dim strQuotedDefault, strcaption0, strcaption1, strcaption2, strcurl0, strcurl1, strcurl2 As String
+        Dim strSubfolderLimit, strQueueLimit As String
 
-        ' Each setting below reuses strCompression to hold its default wrapped in literal double
+        ' Each setting below reuses strQuotedDefault to hold its default wrapped in literal double
         ' quotes, so a stored value that carries the quotes selects the same choice as the plain
         ' default.
-        strCompression = """True"""
+        strQuotedDefault = """True"""
 
         Dim RegPath2 As String = "HKEY_LOCAL_MACHINE\SOFTWARE\FennoVik, Inc.\Remote Backup\Settings"
 
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "VerifyEach", "True")
-        If strxmlPath <> "" Then
-            If strxmlPath = "False" Then
+        strValue = INIRead(gRBackupReg, RegPath2, "VerifyEach", "True")
+        If strValue <> "" Then
+            If strValue = "False" Then
                 cmbTransferVerification.SelectedIndex = 0
-            ElseIf strxmlPath = "True" Or strxmlPath = strCompression Then
+            ElseIf strValue = "True" Or strValue = strQuotedDefault Then
                 cmbTransferVerification.SelectedIndex = 1
             End If
         Else : cmbTransferVerification.SelectedIndex = 1
         End If
 
 
-        strCompression = """2"""
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "Priority", "2")
-        If strxmlPath <> "" Then
+        strQuotedDefault = """2"""
+        strValue = INIRead(gRBackupReg, RegPath2, "Priority", "2")
+        If strValue <> "" Then
             ' Values other than 1, 2, 3 or the quoted default match no case and leave the current
             ' selection as it is.
-            Select Case strxmlPath
+            Select Case strValue
                 Case "1"
                     cmbPriority.SelectedIndex = 0
                 Case "2"
                     cmbPriority.SelectedIndex = 1
                 Case "3"
                     cmbPriority.SelectedIndex = 2
-                Case strCompression
+                Case strQuotedDefault
                     cmbPriority.SelectedIndex = 1
             End Select
         Else : cmbPriority.SelectedIndex = 1
         End If
 
-        strCompression = """0"""
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "LogLevel", "0")
-        If strxmlPath <> "" Then
-            Select Case strxmlPath
+        strQuotedDefault = """0"""
+        strValue = INIRead(gRBackupReg, RegPath2, "LogLevel", "0")
+        If strValue <> "" Then
+            Select Case strValue
                 Case "0"
                     cmbLogLevel.SelectedIndex = 0
                 Case "1"
@@ -69,114 +69,114 @@ Partial Public Class frmUtility
                 Case "3"
                     ' LogLevel 3 maps to index 1, not 3.
                     cmbLogLevel.SelectedIndex = 1
-                Case strCompression
+                Case strQuotedDefault
                     cmbLogLevel.SelectedIndex = 0
             End Select
         Else : cmbLogLevel.SelectedIndex = 0
         End If
 
         'Leaving for backwards compatibility
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "Trace", "False")
+        strValue = INIRead(gRBackupReg, RegPath2, "Trace", "False")
         ' Must stay after the LogLevel block: Trace=True overrides whatever LogLevel chose and is
         ' the only way to reach index 3.
-        If strxmlPath = "True" Then
+        If strValue = "True" Then
             cmbLogLevel.SelectedIndex = 3
         End If
 
-        strCompression = """False"""
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "StealthMode", "False")
-        If strxmlPath = "True" Then
+        strQuotedDefault = """False"""
+        strValue = INIRead(gRBackupReg, RegPath2, "StealthMode", "False")
+        If strValue = "True" Then
             chkStealth.Checked = True
         Else : chkStealth.Checked = False
         End If
 
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "QuietMode", "False")
-        If strxmlPath = "True" Then
+        strValue = INIRead(gRBackupReg, RegPath2, "QuietMode", "False")
+        If strValue = "True" Then
             chkHideProgress.Checked = True
         Else : chkHideProgress.Checked = False
         End If
 
         ' Only "False" unchecks this; any other value, including a malformed one, leaves it
         ' checked.
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "SaveCat", "True")
-        If strxmlPath = "True" Then
+        strValue = INIRead(gRBackupReg, RegPath2, "SaveCat", "True")
+        If strValue = "True" Then
             chkSaveCat.Checked = True
-        ElseIf strxmlPath = "False" Then
+        ElseIf strValue = "False" Then
             chkSaveCat.Checked = False
         Else : chkSaveCat.Checked = True
         End If
 
         ' Only "True" checks this; any other value leaves it unchecked.
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "SkipHidden", "False")
-        If strxmlPath = "True" Then
+        strValue = INIRead(gRBackupReg, RegPath2, "SkipHidden", "False")
+        If strValue = "True" Then
             chkHiddenFiles.Checked = True
-        ElseIf strxmlPath = "False" Then
+        ElseIf strValue = "False" Then
             chkHiddenFiles.Checked = False
         Else : chkHiddenFiles.Checked = False
         End If
 
         ' Only "False" unchecks this; anything else leaves it checked.
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "SkipSystem", "True")
-        If strxmlPath = "True" Then
+        strValue = INIRead(gRBackupReg, RegPath2, "SkipSystem", "True")
+        If strValue = "True" Then
             chkSystemFiles.Checked = True
-        ElseIf strxmlPath = "False" Then
+        ElseIf strValue = "False" Then
             chkSystemFiles.Checked = False
         Else : chkSystemFiles.Checked = True
         End If
 
         ' Only "True" checks this; anything else leaves it unchecked.
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "SkipReadOnly", "False")
-        If strxmlPath = "True" Then
+        strValue = INIRead(gRBackupReg, RegPath2, "SkipReadOnly", "False")
+        If strValue = "True" Then
             chkReadOnlyFiles.Checked = True
-        ElseIf strxmlPath = "False" Then
+        ElseIf strValue = "False" Then
             chkReadOnlyFiles.Checked = False
         Else : chkReadOnlyFiles.Checked = False
         End If
 
         ' Only "False" unchecks this; anything else leaves it checked.
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "SkipTemporary", "True")
-        If strxmlPath = "True" Then
+        strValue = INIRead(gRBackupReg, RegPath2, "SkipTemporary", "True")
+        If strValue = "True" Then
             chkTempFiles.Checked = True
-        ElseIf strxmlPath = "False" Then
+        ElseIf strValue = "False" Then
             chkTempFiles.Checked = False
         Else : chkTempFiles.Checked = True
         End If
 
-        strCompression = """6"""
+        strQuotedDefault = """6"""
         ' This one comes from the Schedule section of gRBackupINI, not RegPath2. Levels 1, 6 and 9
         ' map to items 0, 1 and 2; other values leave the selection unchanged.
-        strxmlPath = INIRead(gRBackupINI, "Schedule", "CompLevel", "6")
-        If strxmlPath <> "" Then
-            Select Case strxmlPath
+        strValue = INIRead(gRBackupINI, "Schedule", "CompLevel", "6")
+        If strValue <> "" Then
+            Select Case strValue
                 Case "1"
                     cmbCompression.SelectedIndex = 0
                 Case "6"
                     cmbCompression.SelectedIndex = 1
                 Case "9"
                     cmbCompression.SelectedIndex = 2
-                Case strCompression
+                Case strQuotedDefault
                     cmbCompression.SelectedIndex = 1
             End Select
         Else : cmbCompression.SelectedIndex = 1
         End If
 
         ' CStr of a Boolean yields "True" or "False", which the comparison below relies on.
-        strxmlPath = CStr(GetAutoRun(True))
-        If strxmlPath = "True" Then
+        strValue = CStr(GetAutoRun(True))
+        If strValue = "True" Then
             chkRunSchedule.Checked = True
         Else : chkRunSchedule.Checked = False
         End If
 
 
-        strCompression = """250"""
-        tx = INIRead(gRBackupReg, RegPath2, "QueueLimit", "250")
-        If tx <> "" Then
-            If tx <> strCompression Then
+        strQuotedDefault = """250"""
+        strQueueLimit = INIRead(gRBackupReg, RegPath2, "QueueLimit", "250")
+        If strQueueLimit <> "" Then
+            If strQueueLimit <> strQuotedDefault Then
                 ' CInt raises an error on a non-numeric value such as "abc", which jumps to
                 ' ErrHandler and skips every setting read after this one. Values outside 1 to
                 ' 10000, e.g. "0" or "20000", fall back to 250.
-                If CInt(tx) >= 1 And CInt(tx) <= 10000 Then
-                    txtQueueLimit.Text = tx
+                If CInt(strQueueLimit) >= 1 And CInt(strQueueLimit) <= 10000 Then
+                    txtQueueLimit.Text = strQueueLimit
                 Else : txtQueueLimit.Text = "250"
                 End If
             Else : txtQueueLimit.Text = "250"
@@ -184,12 +184,12 @@ Partial Public Class frmUtility
         Else : txtQueueLimit.Text = "250"
         End If
 
-        strCompression = """5000"""
-        qx = INIRead(gRBackupReg, RegPath2, "SubfolderLimit", "5000")
-        If qx <> "" Then
-            If qx <> strCompression Then
-                If CInt(qx) >= 1 And CInt(qx) <= 10000 Then
-                    txtSubfolderlimit.Text = qx
+        strQuotedDefault = """5000"""
+        strSubfolderLimit = INIRead(gRBackupReg, RegPath2, "SubfolderLimit", "5000")
+        If strSubfolderLimit <> "" Then
+            If strSubfolderLimit <> strQuotedDefault Then
+                If CInt(strSubfolderLimit) >= 1 And CInt(strSubfolderLimit) <= 10000 Then
+                    txtSubfolderlimit.Text = strSubfolderLimit
                 Else : txtSubfolderlimit.Text = "5000"
                 End If
             Else : txtSubfolderlimit.Text = "5000"
@@ -197,11 +197,11 @@ Partial Public Class frmUtility
         Else : txtSubfolderlimit.Text = "5000"
         End If
 
-        strCompression = """60"""
+        strQuotedDefault = """60"""
         Dim timeout As String
         timeout = INIRead(gRBackupReg, RegPath2, "Timeout", "60")
         If timeout <> "" Then
-            If timeout <> strCompression Then
+            If timeout <> strQuotedDefault Then
                 ' Accepts 60 to 6000; e.g. "30" is shown as 60.
                 If CInt(timeout) >= 60 And CInt(timeout) <= 6000 Then
                     txtTimeout.Text = timeout
@@ -212,14 +212,14 @@ Partial Public Class frmUtility
         Else : txtTimeout.Text = "60"
         End If
 
-        strCompression = """0"""
-        Dim names As String
-        names = INIRead(gRBackupReg, RegPath2, "StoreNameChars", "0")
-        If names <> "" Then
-            If names <> strCompression Then
+        strQuotedDefault = """0"""
+        Dim strStoreNameChars As String
+        strStoreNameChars = INIRead(gRBackupReg, RegPath2, "StoreNameChars", "0")
+        If strStoreNameChars <> "" Then
+            If strStoreNameChars <> strQuotedDefault Then
                 ' Accepts 1 to 55; anything else, including the stored default 0, shows "0".
-                If CInt(names) >= 1 And CInt(names) <= 55 Then
-                    txtStoreNameChars.Text = names
+                If CInt(strStoreNameChars) >= 1 And CInt(strStoreNameChars) <= 55 Then
+                    txtStoreNameChars.Text = strStoreNameChars
                 Else : txtStoreNameChars.Text = "0"
                 End If
             Else : txtStoreNameChars.Text = "0"
@@ -228,11 +228,11 @@ Partial Public Class frmUtility
             txtStoreNameChars.Text = "0"
         End If
 
-        strCompression = """3"""
+        strQuotedDefault = """3"""
         Dim retain As String
         retain = INIRead(gRBackupReg, RegPath2, "RetainLogs", "3")
         If retain <> "" Then
-            If retain <> strCompression Then
+            If retain <> strQuotedDefault Then
                 ' Only a lower bound is checked: any positive count is kept, e.g. "365".
                 If CInt(retain) > 0 Then
                     txtRetainLogs.Text = retain
@@ -243,29 +243,29 @@ Partial Public Class frmUtility
         Else : txtRetainLogs.Text = "3"
         End If
 
-        strCompression = """False"""
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "ShowSchedule", "False")
-        If strxmlPath <> "" Then
-            Select Case strxmlPath
+        strQuotedDefault = """False"""
+        strValue = INIRead(gRBackupReg, RegPath2, "ShowSchedule", "False")
+        If strValue <> "" Then
+            Select Case strValue
                 Case "True"
                     cmbShowSchedule.SelectedIndex = 1
                 Case "False"
                     cmbShowSchedule.SelectedIndex = 0
-                Case strCompression
+                Case strQuotedDefault
                     cmbShowSchedule.SelectedIndex = 0
             End Select
         Else : cmbShowSchedule.SelectedIndex = 0
         End If
 
         'load Bit Settings from Registry
-        strCompression = """10000"""
-        Dim strPath As String
-        strPath = INIRead(gRBackupReg, RegPath2, "BitBackupFolderLimit", "10000")
-        If strPath <> "" Then
-            If strPath <> strCompression Then
+        strQuotedDefault = """10000"""
+        Dim strSetting As String
+        strSetting = INIRead(gRBackupReg, RegPath2, "BitBackupFolderLimit", "10000")
+        If strSetting <> "" Then
+            If strSetting <> strQuotedDefault Then
                 ' Accepts 100 to 10000; e.g. "50" is shown as 10000.
-                If CInt(strPath) >= 100 And CInt(strPath) <= 10000 Then
-                    txtBitBackupFolderLimit.Text = strPath
+                If CInt(strSetting) >= 100 And CInt(strSetting) <= 10000 Then
+                    txtBitBackupFolderLimit.Text = strSetting
                 Else : txtBitBackupFolderLimit.Text = "10000"
                 End If
             Else : txtBitBackupFolderLimit.Text = "10000"
@@ -273,11 +273,11 @@ Partial Public Class frmUtility
         Else : txtBitBackupFolderLimit.Text = "10000"
         End If
 
-        strCompression = """16"""
+        strQuotedDefault = """16"""
         Dim memval As String
         memval = INIRead(gRBackupReg, RegPath2, "BitMaxMemoryUsage", "16")
         If memval <> "" Then
-            If memval <> strCompression Then
+            If memval <> strQuotedDefault Then
                 Dim iCount As Integer
                 ' Assumes cmbMaxMemory has at least eight items; fewer raise an error. A value
                 ' matching no item text leaves the selection unchanged, while an empty or quoted
@@ -292,11 +292,11 @@ Partial Public Class frmUtility
         Else : cmbMaxMemory.SelectedIndex = 0
         End If
 
-        strCompression = """4"""
+        strQuotedDefault = """4"""
         Dim spval As String
         spval = INIRead(gRBackupReg, RegPath2, "BitSpeedLevel", "4")
         If spval <> "" Then
-            If spval <> strCompression Then
+            If spval <> strQuotedDefault Then
                 Dim iCount As Integer
                 ' Assumes cmbSpeedLevel has at least four items. Unlike the other defaults, an
                 ' empty or quoted value picks item 2 here.
@@ -310,39 +310,39 @@ Partial Public Class frmUtility
         Else : cmbSpeedLevel.SelectedIndex = 2
         End If
 
-        strCompression = """"""
-        strPath = INIRead(gRBackupReg, RegPath2, "ProURLCaption", "")
+        strQuotedDefault = """"""
+        strSetting = INIRead(gRBackupReg, RegPath2, "ProURLCaption", "")
         ' An empty value leaves the text box untouched rather than clearing it; the same holds for
         ' the caption and URL fields below.
-        If strPath <> "" Then
-            If strPath <> strCompression Then
-                txtProCaption.Text = strPath
+        If strSetting <> "" Then
+            If strSetting <> strQuotedDefault Then
+                txtProCaption.Text = strSetting
             Else : txtProCaption.Text = ""
             End If
         End If
-        strCompression = """"""
+        strQuotedDefault = """"""
         Dim psurl As String
         psurl = INIRead(gRBackupReg, RegPath2, "ProURL", "")
         If psurl <> "" Then
-            If psurl <> strCompression Then
+            If psurl <> strQuotedDefault Then
                 txtProUrl.Text = psurl
             Else : txtProUrl.Text = ""
             End If
         End If
 
-        strCompression = """"""
-        strPath = INIRead(gRBackupReg, RegPath2, "CustomMenuCaption", "")
-        If strPath <> "" Then
-            If strPath <> strCompression Then
-                txtCMenuCaption.Text = strPath
+        strQuotedDefault = """"""
+        strSetting = INIRead(gRBackupReg, RegPath2, "CustomMenuCaption", "")
+        If strSetting <> "" Then
+            If strSetting <> strQuotedDefault Then
+                txtCMenuCaption.Text = strSetting
             Else : txtCMenuCaption.Text = ""
             End If
         End If
 
-        strCompression = """"""
+        strQuotedDefault = """"""
         strcaption0 = INIRead(gRBackupReg, RegPath2, "CustomSubMenu0", "")
         If strcaption0 <> "" Then
-            If strcaption0 <> strCompression Then
+            If strcaption0 <> strQuotedDefault Then
                 txtCcaption0.Text = strcaption0
             Else : txtCcaption0.Text = ""
             End If
@@ -350,7 +350,7 @@ Partial Public Class frmUtility
 
         strcaption1 = INIRead(gRBackupReg, RegPath2, "CustomSubMenu1", "")
         If strcaption1 <> "" Then
-            If strcaption1 <> strCompression Then
+            If strcaption1 <> strQuotedDefault Then
                 txtCcaption1.Text = strcaption1
             Else : txtCcaption1.Text = ""
             End If
@@ -358,7 +358,7 @@ Partial Public Class frmUtility
 
         strcaption2 = INIRead(gRBackupReg, RegPath2, "CustomSubMenu2", "")
         If strcaption2 <> "" Then
-            If strcaption2 <> strCompression Then
+            If strcaption2 <> strQuotedDefault Then
                 txtCcaption2.Text = strcaption2
             Else : txtCcaption2.Text = ""
             End If
@@ -366,7 +366,7 @@ Partial Public Class frmUtility
 
         strcurl0 = INIRead(gRBackupReg, RegPath2, "CustomSubURL0", "")
         If strcurl0 <> "" Then
-            If strcurl0 <> strCompression Then
+            If strcurl0 <> strQuotedDefault Then
                 txtCUrl0.Text = strcurl0
             Else : txtCUrl0.Text = ""
             End If
@@ -374,7 +374,7 @@ Partial Public Class frmUtility
 
         strcurl1 = INIRead(gRBackupReg, RegPath2, "CustomSubURL1", "")
         If strcurl1 <> "" Then
-            If strcurl1 <> strCompression Then
+            If strcurl1 <> strQuotedDefault Then
                 txtCUrl1.Text = strcurl1
             Else : txtCUrl1.Text = ""
             End If
@@ -382,41 +382,41 @@ Partial Public Class frmUtility
 
         strcurl2 = INIRead(gRBackupReg, RegPath2, "CustomSubURL2", "")
         If strcurl2 <> "" Then
-            If strcurl2 <> strCompression Then
+            If strcurl2 <> strQuotedDefault Then
                 txtCUrl2.Text = strcurl2
             Else : txtCUrl2.Text = ""
             End If
         End If
 
-        strCompression = """True"""
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "SkipTempFiles", "True")
+        strQuotedDefault = """True"""
+        strValue = INIRead(gRBackupReg, RegPath2, "SkipTempFiles", "True")
         ' From here on an empty value matches no case and leaves the control unchanged. Note
         ' "True" is item 0 here, the reverse of most combos above.
-        Select Case strxmlPath
+        Select Case strValue
             Case "True"
                 cmbSkipTempFiles.SelectedIndex = 0
             Case "False"
                 cmbSkipTempFiles.SelectedIndex = 1
-            Case strCompression
+            Case strQuotedDefault
                 cmbSkipTempFiles.SelectedIndex = 0
         End Select
 
-        strCompression = """False"""
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "AdvancedMode", "False")
-        Select Case strxmlPath
+        strQuotedDefault = """False"""
+        strValue = INIRead(gRBackupReg, RegPath2, "AdvancedMode", "False")
+        Select Case strValue
             Case "True"
                 cmbMode.SelectedIndex = 1
             Case "False"
                 cmbMode.SelectedIndex = 0
-            Case strCompression
+            Case strQuotedDefault
                 cmbMode.SelectedIndex = 0
         End Select
 
-        strCompression = """NO"""
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "InstallService", "NO")
+        strQuotedDefault = """NO"""
+        strValue = INIRead(gRBackupReg, RegPath2, "InstallService", "NO")
         ' All three radio buttons are set in every case, so the result does not depend on their
         ' earlier state. An unmatched value leaves them as they were.
-        Select Case strxmlPath
+        Select Case strValue
             Case "YES"
                 radServiceYes.Checked = True
                 radServiceNo.Checked = False
@@ -429,7 +429,7 @@ Partial Public Class frmUtility
                 radServiceYes.Checked = False
                 radServiceNo.Checked = False
                 radServiceAsk.Checked = True
-            Case strCompression
+            Case strQuotedDefault
                 radServiceYes.Checked = False
                 radServiceNo.Checked = True
                 radServiceAsk.Checked = False
@@ -445,9 +445,9 @@ Partial Public Class frmUtility
             radOFANo.Enabled = False
             radOFAAsk.Enabled = False
         Else
-            strCompression = """ASK"""
-            strxmlPath = INIRead(gRBackupReg, RegPath2, "InstallOFA", "ASK")
-            Select Case strxmlPath
+            strQuotedDefault = """ASK"""
+            strValue = INIRead(gRBackupReg, RegPath2, "InstallOFA", "ASK")
+            Select Case strValue
                 Case "YES"
                     radOFAYes.Checked = True
                     radOFANo.Checked = False
@@ -460,7 +460,7 @@ Partial Public Class frmUtility
                     radOFAYes.Checked = False
                     radOFANo.Checked = False
                     radOFAAsk.Checked = True
-                Case strCompression
+                Case strQuotedDefault
                     radOFAYes.Checked = False
                     radOFANo.Checked = False
                     radOFAAsk.Checked = True
@@ -468,36 +468,36 @@ Partial Public Class frmUtility
         End If
 
         'Volume Shadow-Copy Service settings
-        strCompression = """True"""
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "EnableVSS", "True")
-        Select Case strxmlPath
+        strQuotedDefault = """True"""
+        strValue = INIRead(gRBackupReg, RegPath2, "EnableVSS", "True")
+        Select Case strValue
             Case "True"
                 VSSON.Checked = True
                 VSSOFF.Checked = False
             Case "False"
                 VSSON.Checked = False
                 VSSOFF.Checked = True
-            Case strCompression
+            Case strQuotedDefault
                 VSSON.Checked = True
                 VSSOFF.Checked = False
         End Select
 
-        strCompression = """False"""
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "OverrideAS", "False")
+        strQuotedDefault = """False"""
+        strValue = INIRead(gRBackupReg, RegPath2, "OverrideAS", "False")
         ' Also reversed: True is item 0, False is item 1.
-        Select Case strxmlPath
+        Select Case strValue
             Case "True"
                 cmbOverrideAS.SelectedIndex = 0
             Case "False"
                 cmbOverrideAS.SelectedIndex = 1
-            Case strCompression
+            Case strQuotedDefault
                 cmbOverrideAS.SelectedIndex = 1
         End Select
 
-        strCompression = """False"""
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "PromptTemp", "False")
+        strQuotedDefault = """False"""
+        strValue = INIRead(gRBackupReg, RegPath2, "PromptTemp", "False")
         ' True clears and disables the temp path field, overriding the value set at the top.
-        Select Case strxmlPath
+        Select Case strValue
             Case "True"
                 txtTempPath.Text = ""
                 txtTempPath.Enabled = False
@@ -508,17 +508,17 @@ Partial Public Class frmUtility
                 txtTempPath.Enabled = True
                 chkPromptTemp.Checked = False
                 btnPromptText.Visible = False
-            Case strCompression
+            Case strQuotedDefault
                 txtTempPath.Text = strTempPath
                 txtTempPath.Enabled = True
                 chkPromptTemp.Checked = False
                 btnPromptText.Visible = False
         End Select
 
-        strCompression = """False"""
-        strxmlPath = INIRead(gRBackupReg, RegPath2, "PromptBit", "False")
+        strQuotedDefault = """False"""
+        strValue = INIRead(gRBackupReg, RegPath2, "PromptBit", "False")
         ' True clears and disables the reference path field, overriding the value set at the top.
-        Select Case strxmlPath
+        Select Case strValue
             Case "True"
                 txtBitRefPath.Text = ""
                 txtBitRefPath.Enabled = False
@@ -529,7 +529,7 @@ Partial Public Class frmUtility
                 txtBitRefPath.Enabled = True
                 chkPromptBit.Checked = False
                 btnPromptText1.Visible = False
-            Case strCompression
+            Case strQuotedDefault
                 txtBitRefPath.Text = strBitRefPath
                 txtBitRefPath.Enabled = True
                 chkPromptBit.Checked = False

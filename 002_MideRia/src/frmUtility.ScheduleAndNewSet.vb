@@ -24,8 +24,8 @@ Partial Public Class frmUtility
 		Dim setEncryptMethod As Integer
 
 		' patch settings
-		Dim lngPatchNumber As Integer
 		Dim lngPatchThreshold As Integer
+		Dim lngPatchNumber As Integer
 		Dim lngPatchMode As Integer
 		Dim lngbeforeafter As Integer
 		Dim strThreshold As String
@@ -125,15 +125,15 @@ Partial Public Class frmUtility
 			arrWeekdays(6) = False
 		End If
 		
-		Dim setServerTimeDW As Boolean
+		Dim bTaskSch As Boolean
 		Dim setShutdown As Integer
 		
 		setStartTime = Format(cmbStartTime1.Text, "Medium Time")
 		setTime = CDate(setStartTime)
 		setWindow = cmbAttemptWindow.SelectedIndex
-		Dim setServerTime1 As Integer
+		Dim intWindowHours As Integer
 		
-		setServerTime1 = 23 - setWindow
+		intWindowHours = 23 - setWindow
 		
 		setSetsOnServer = System.Convert.ToInt32(UpDownSets.Value)
 		setStoreMethod = 1
@@ -164,7 +164,7 @@ Partial Public Class frmUtility
 			lngbeforeafter = 0
 		End If
 		
-		lngPatchThreshold = System.Convert.ToInt32(NumericUpDown3.Value)
+		lngPatchNumber = System.Convert.ToInt32(NumericUpDown3.Value)
 		
 		' If using Differential BUType, set the patch mode.
 		If chkDiffMode.Checked = False Then
@@ -183,7 +183,7 @@ Partial Public Class frmUtility
 		Else
 			strThreshold = "0"
 		End If
-		lngPatchNumber = CLng(strThreshold)
+		lngPatchThreshold = CLng(strThreshold)
 		' patch threshold *********
 		
 		Dim setRefPath As String
@@ -220,14 +220,14 @@ Partial Public Class frmUtility
 			setShutdown = 0
 		End If
 		
-		setServerTimeDW = chkTskScheduler.Checked
+		bTaskSch = chkTskScheduler.Checked
 
 		setEncryptMethod = cmbEncryptMethod.SelectedIndex
 
 		Dim lSelection As Integer = cmbSelection.SelectedIndex()
 
 		glngDisplaySetID = GetSetID()
-		SaveScheduleCtls(glngDisplaySetID, intTime, arrFreqOpt, arrWeekdays, datSetDate, setStartTime, setTime, setServerTime1, setSetsOnServer, setStoreMethod, setPermanent, setPurgeByDate, setPurgeDays, fSize, setCompLevel, setEncryptMethod, lngPatchThreshold, lngPatchNumber, lngPatchMode, setShutdown, setServerTimeDW, strTaskUser, strTaskPass, strFlags, lSelection, setPurgeDeleted)
+		SaveScheduleCtls(glngDisplaySetID, intTime, arrFreqOpt, arrWeekdays, datSetDate, setStartTime, setTime, intWindowHours, setSetsOnServer, setStoreMethod, setPermanent, setPurgeByDate, setPurgeDays, fSize, setCompLevel, setEncryptMethod, lngPatchNumber, lngPatchThreshold, lngPatchMode, setShutdown, bTaskSch, strTaskUser, strTaskPass, strFlags, lSelection, setPurgeDeleted)
 LocalExit: 
 		Exit Sub
 LocalErr: 

@@ -9,9 +9,9 @@ Partial Public Class frmUtility
 #Region "Functs"
     Private Function BackupScheduleText(ByVal rs As Recordset) As String
         On Error GoTo errPopulate
-        Dim BType, works As String
-        Dim fivenum, kbytes As Double
-        Dim Monthly, stime, fulltime As String
+        Dim BType, strAutoMark As String
+        Dim dblSizeLimit, dblSizeGB As Double
+        Dim strSchedule, stime, fulltime As String
         ' LoadingSet is Shared, so the flag is seen by every instance of this form while the
         ' controls are being filled.
         LoadingSet = True
@@ -52,7 +52,7 @@ Partial Public Class frmUtility
         End Select
         ' Frequency codes are 0 daily, 1 weekly, 2 monthly, 3 once only and 4 on demand.
         Select Case rs.Fields("Frequency").Value
-            Case 0 : Monthly = "Daily"
+            Case 0 : strSchedule = "Daily"
                 rbDaily.Checked = True
                 DisableAll(False)
                 lblRequiredFields.Visible = False
@@ -64,7 +64,7 @@ Partial Public Class frmUtility
                 lblstart.Visible = False
                 lbldate.Visible = False
                 txtStartDate.Visible = False
-                Monthly = "Weekly:"
+                strSchedule = "Weekly:"
                 rbWeekly.Checked = True
                 chkEvery.Enabled = True
                 chkEvery.Checked = True
@@ -72,7 +72,7 @@ Partial Public Class frmUtility
                 ' their state, and a day is enabled below only when it is set.
                 DisableAll(False, 2)
                 If rs.Fields("Sun").Value = True Then
-                    Monthly = Monthly & "Sun" & ","
+                    strSchedule = strSchedule & "Sun" & ","
                     enabledays()
                     chkSunday.Checked = True
                 Else
@@ -80,7 +80,7 @@ Partial Public Class frmUtility
                 End If
 
                 If rs.Fields("Mon").Value = True Then
-                    Monthly = Monthly & "Mon" & ","
+                    strSchedule = strSchedule & "Mon" & ","
                     enabledays()
                     chkMonday.Checked = True
                 Else
@@ -88,7 +88,7 @@ Partial Public Class frmUtility
                 End If
 
                 If rs.Fields("Tue").Value = True Then
-                    Monthly = Monthly & "Tue" & ","
+                    strSchedule = strSchedule & "Tue" & ","
                     enabledays()
                     chkTuesday.Checked = True
                 Else
@@ -96,7 +96,7 @@ Partial Public Class frmUtility
                 End If
 
                 If rs.Fields("Wed").Value = True Then
-                    Monthly = Monthly & "Wed" & ","
+                    strSchedule = strSchedule & "Wed" & ","
                     enabledays()
                     chkWednesday.Checked = True
                 Else
@@ -104,21 +104,21 @@ Partial Public Class frmUtility
                 End If
 
                 If rs.Fields("Thu").Value = True Then
-                    Monthly = Monthly & "Thu" & ","
+                    strSchedule = strSchedule & "Thu" & ","
                     enabledays()
                     chkThursday.Checked = True
                 Else
                     chkThursday.Checked = False
                 End If
                 If rs.Fields("Fri").Value = True Then
-                    Monthly = Monthly & "Fri" & ","
+                    strSchedule = strSchedule & "Fri" & ","
                     enabledays()
                     chkFriday.Checked = True
                 Else
                     chkFriday.Checked = False
                 End If
                 If rs.Fields("Sat").Value = True Then
-                    Monthly = Monthly & "Sat" & ","
+                    strSchedule = strSchedule & "Sat" & ","
                     enabledays()
                     chkSaturday.Checked = True
                 Else
@@ -126,13 +126,13 @@ Partial Public Class frmUtility
                 End If
                 ' Each day adds a trailing comma, which is stripped once here. "Weekly:Sun,Wed,"
                 ' becomes "Weekly:Sun,Wed". With no day set, "Weekly:" stays as it is.
-                If Strings.Right(Monthly, 1) = "," Then
-                    Monthly = Strings.Left(Monthly, Len(Monthly) - 1)
+                If Strings.Right(strSchedule, 1) = "," Then
+                    strSchedule = Strings.Left(strSchedule, Len(strSchedule) - 1)
                 End If
                 ValidateOK()
             ' Ordinals are each wrapped in spaces and days follow directly. First, Third and Mon
             ' give "Monthly 1st  3rd Mon", with two spaces between ordinals.
-            Case 2 : Monthly = "Monthly"
+            Case 2 : strSchedule = "Monthly"
                 ' All boxes are cleared and enabled before this record's values are applied, so
                 ' checks left by a previously shown record cannot remain.
                 UncheckAll(False)
@@ -144,37 +144,37 @@ Partial Public Class frmUtility
                 lbldate.Visible = False
                 txtStartDate.Visible = False
                 If rs.Fields("First").Value = True Then
-                    Monthly = Monthly & " 1st "
+                    strSchedule = strSchedule & " 1st "
                     chkFirst.Checked = True
                 Else
                     chkFirst.Checked = False
                 End If
                 If rs.Fields("Second").Value = True Then
-                    Monthly = Monthly & " 2nd "
+                    strSchedule = strSchedule & " 2nd "
                     chkSecond.Checked = True
                 Else
                     chkSecond.Checked = False
                 End If
                 If rs.Fields("Third").Value = True Then
-                    Monthly = Monthly & " 3rd "
+                    strSchedule = strSchedule & " 3rd "
                     chkThird.Checked = True
                 Else
                     chkThird.Checked = False
                 End If
                 If rs.Fields("Fourth").Value = True Then
-                    Monthly = Monthly & " 4th "
+                    strSchedule = strSchedule & " 4th "
                     chkFourth.Checked = True
                 Else
                     chkFourth.Checked = False
                 End If
                 If rs.Fields("Fifth").Value = True Then
-                    Monthly = Monthly & " 5th "
+                    strSchedule = strSchedule & " 5th "
                     chkFifth.Checked = True
                 Else
                     chkFifth.Checked = False
                 End If
                 If rs.Fields("Sun").Value = True Then
-                    Monthly = Monthly & "Sun" & ","
+                    strSchedule = strSchedule & "Sun" & ","
                     enabledays()
                     chkSunday.Checked = True
                 Else
@@ -182,7 +182,7 @@ Partial Public Class frmUtility
                 End If
 
                 If rs.Fields("Mon").Value = True Then
-                    Monthly = Monthly & "Mon" & ","
+                    strSchedule = strSchedule & "Mon" & ","
                     enabledays()
                     chkMonday.Checked = True
                 Else
@@ -190,7 +190,7 @@ Partial Public Class frmUtility
                 End If
 
                 If rs.Fields("Tue").Value = True Then
-                    Monthly = Monthly & "Tue" & ","
+                    strSchedule = strSchedule & "Tue" & ","
                     enabledays()
                     chkTuesday.Checked = True
                 Else
@@ -198,7 +198,7 @@ Partial Public Class frmUtility
                 End If
 
                 If rs.Fields("Wed").Value = True Then
-                    Monthly = Monthly & "Wed" & ","
+                    strSchedule = strSchedule & "Wed" & ","
                     enabledays()
                     chkWednesday.Checked = True
                 Else
@@ -206,40 +206,40 @@ Partial Public Class frmUtility
                 End If
 
                 If rs.Fields("Thu").Value = True Then
-                    Monthly = Monthly & "Thu" & ","
+                    strSchedule = strSchedule & "Thu" & ","
                     enabledays()
                     chkThursday.Checked = True
                 Else
                     chkThursday.Checked = False
                 End If
                 If rs.Fields("Fri").Value = True Then
-                    Monthly = Monthly & "Fri" & ","
+                    strSchedule = strSchedule & "Fri" & ","
                     enabledays()
                     chkFriday.Checked = True
                 Else
                     chkFriday.Checked = False
                 End If
                 If rs.Fields("Sat").Value = True Then
-                    Monthly = Monthly & "Sat" & ","
+                    strSchedule = strSchedule & "Sat" & ","
                     enabledays()
                     chkSaturday.Checked = True
                 Else
                     chkSaturday.Checked = False
                 End If
-                If Strings.Right(Monthly, 1) = "," Then
-                    Monthly = Strings.Left(Monthly, Len(Monthly) - 1)
+                If Strings.Right(strSchedule, 1) = "," Then
+                    strSchedule = Strings.Left(strSchedule, Len(strSchedule) - 1)
                 End If
                 ValidateOK()
             ' The once-only text ends with a space, so the summary gets two spaces before the
             ' time.
-            Case 3 : Monthly = "Once Only: " & rs.Fields("SetDate").Value & " "
+            Case 3 : strSchedule = "Once Only: " & rs.Fields("SetDate").Value & " "
                 rbOnceOnly.Checked = True
                 lblstart.Visible = True
                 lbldate.Visible = True
                 txtStartDate.Visible = True
                 txtStartDate.Text = rs.Fields("SetDate").Value
                 DisableAll(False)
-            Case 4 : Monthly = "On Demand"
+            Case 4 : strSchedule = "On Demand"
                 rbOnDemand.Checked = True
                 DisableAll(False)
                 lblstart.Visible = False
@@ -311,10 +311,10 @@ Partial Public Class frmUtility
 
 
         If Not IsDBNull(rs.Fields("SizeLimit").Value) Then
-            fivenum = rs.Fields("SizeLimit").Value
+            dblSizeLimit = rs.Fields("SizeLimit").Value
 
             ' A SizeLimit of 0 means unlimited, so the quota fields are emptied and disabled.
-            If fivenum = 0 Then
+            If dblSizeLimit = 0 Then
                 chkUnlimited.Checked = True
                 txtSessionQuota.Enabled = False
                 txtSessionQuota.Text = ""
@@ -327,12 +327,12 @@ Partial Public Class frmUtility
                 ' Values up to 1024 are shown as stored with unit index 0. Larger values are
                 ' divided by 1024 and shown with unit index 1, so 1536 shows as "1.50" and 2048 as
                 ' "2.00".
-                If fivenum > 0 And fivenum <= 1024 Then
-                    txtSessionQuota.Text = fivenum
+                If dblSizeLimit > 0 And dblSizeLimit <= 1024 Then
+                    txtSessionQuota.Text = dblSizeLimit
                     cmbMBGB.SelectedIndex = 0
-                ElseIf fivenum > 1024 Then
-                    kbytes = fivenum / 1024
-                    txtSessionQuota.Text = Format(kbytes, "##.00")
+                ElseIf dblSizeLimit > 1024 Then
+                    dblSizeGB = dblSizeLimit / 1024
+                    txtSessionQuota.Text = Format(dblSizeGB, "##.00")
                     cmbMBGB.SelectedIndex = 1
                 End If
             End If
@@ -363,9 +363,9 @@ Partial Public Class frmUtility
         excount = 0
         UpdateCount()
 
-        ' works marks auto selection in the summary: "+" when on, a space when off.
+        ' strAutoMark marks auto selection in the summary: "+" when on, a space when off.
         If rs.Fields("AutoSelect").Value = True Then
-            works = "+"
+            strAutoMark = "+"
             EnableAutoControls(True)
             AutoOn.Checked = True
             btnEditAuto.Enabled = True
@@ -377,7 +377,7 @@ Partial Public Class frmUtility
             LoadMDBExt(GetSetID(), False)
             EnableAutoControls(False)
 
-            works = " "
+            strAutoMark = " "
         End If
         ' btaskLoading is True only while chkTskScheduler.Checked is assigned, so code that runs
         ' during that assignment can see that the change comes from loading.
@@ -429,7 +429,7 @@ Partial Public Class frmUtility
         ' example, an incremental weekly job on Mon and Fri at 14:30 with auto selection gives
         ' "(Incr,Weekly:Mon,Fri 02:30 PM)+". If BUType is outside 1 to 4, BType stays unset and
         ' the text starts "(,".
-        BackupScheduleText = "(" & BType & "," & Monthly & " " & fulltime & ")" & works
+        BackupScheduleText = "(" & BType & "," & strSchedule & " " & fulltime & ")" & strAutoMark
 exitPopulate:
         LoadingSet = False
         Exit Function
