@@ -165,7 +165,7 @@ Partial Public Class frmUtility
         '' Purpose   : Create new fields into the catalog
         On Error GoTo L2
         Dim pTbd As DAO.TableDef
-        Dim pFip As DAO.Field
+        Dim pFld As DAO.Field
         Dim i As Integer
         createFieldsCatalog = False
         Dim Count As Integer = 1
@@ -180,18 +180,18 @@ Partial Public Class frmUtility
             pTbd = pdb.TableDefs(TableName)
 
             For i = 0 To pTbd.Fields.Count - 1
-                pFip = pTbd.Fields(i)
+                pFld = pTbd.Fields(i)
                 ' A field that already exists counts as success, so calling this again for the
                 ' same field is harmless. When AllowZeroLength is requested, the flag is raised on
                 ' the existing field before returning.
-                If pFip.Name = FieldName Then
+                If pFld.Name = FieldName Then
                     If AllowZeroLength = True Then
-                        If Not pFip.AllowZeroLength Then
-                            pFip.AllowZeroLength = True
+                        If Not pFld.AllowZeroLength Then
+                            pFld.AllowZeroLength = True
                             ' The field is already in the table, so an error from appending it
                             ' again is passed over, as before; other errors still go to L2.
                             On Error Resume Next
-                            pTbd.Fields.Append(pFip)
+                            pTbd.Fields.Append(pFld)
                             pTbd.Fields.Refresh()
                             On Error GoTo L2
                         End If
@@ -201,18 +201,18 @@ Partial Public Class frmUtility
                 End If
             Next i
 
-            ' Only FieldType 10 passes Size to CreateField; every other type uses the default size
-            ' for its type.
-            If FieldType = 10 Then
-                pFip = pTbd.CreateField(FieldName, FieldType, Size)
+            ' Only dbText passes Size to CreateField; every other type uses the default size for
+            ' its type.
+            If FieldType = DAO.DataTypeEnum.dbText Then
+                pFld = pTbd.CreateField(FieldName, FieldType, Size)
 
             Else
-                pFip = pTbd.CreateField(FieldName, FieldType)
+                pFld = pTbd.CreateField(FieldName, FieldType)
             End If
             If AllowZeroLength = True Then
-                pFip.AllowZeroLength = True
+                pFld.AllowZeroLength = True
             End If
-            pTbd.Fields.Append(pFip)
+            pTbd.Fields.Append(pFld)
             pTbd.Fields.Refresh()
             pTbd = Nothing
             ' Count limits the loop to three create-and-check passes.
@@ -241,13 +241,13 @@ L2:
     ''' failure to open the database is raised to the caller before any field is touched.
     ''' </summary>
     Private Function createnewfields() As Boolean
-        Dim mbdengine As DAO.DBEngine
+        Dim dbEngine As DAO.DBEngine
         Dim db As DAO.Database
-        Dim pub As String
+        Dim strDBPath As String
 
-        mbdengine = New DAO.DBEngineClass
-        pub = AppendBS(setdbpath) + "backup.mdb"
-        db = mbdengine.OpenDatabase(pub, , , )
+        dbEngine = New DAO.DBEngineClass
+        strDBPath = AppendBS(setdbpath) + "backup.mdb"
+        db = dbEngine.OpenDatabase(strDBPath, , , )
 
         createnewfields = False
 
@@ -281,7 +281,7 @@ L2:
         createFieldsCatalog(db, "Schedule", "PurgeDeleted", DAO.DataTypeEnum.dbInteger, 0)
         ' The database is closed only on this path, after every field call has returned.
         db.Close()
-        mbdengine = Nothing
+        dbEngine = Nothing
         db = Nothing
 
 

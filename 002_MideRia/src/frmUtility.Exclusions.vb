@@ -159,7 +159,7 @@ ErrHandler1:
         Dim lngcounter As Integer
         Dim lngcounter2 As Integer
         Dim lngUBound As Integer
-        Dim blngMatch As Boolean
+        Dim bNoMatch As Boolean
         Dim strFileToAdd As Boolean
         Dim newcol As Collection
         Dim resp As Integer
@@ -191,14 +191,13 @@ ErrHandler1:
         dbBackup.Open()
 
         rstbackupset = New ADODB.Recordset
-        rstbackupset.CursorType = 2
-        rstbackupset.LockType = 3
+        rstbackupset.CursorType = ADODB.CursorTypeEnum.adOpenDynamic
+        rstbackupset.LockType = ADODB.LockTypeEnum.adLockOptimistic
 
         strSQL = "SELECT * FROM BackupSet WHERE SetNameID = " & setid & " AND FilePath = 'WILDCARDS'"
 
-        ' Mode 2 and lock 3 are ADO's dynamic cursor and optimistic locking, which allow Delete,
-        ' AddNew and Update on this recordset.
-        rstbackupset.Open(strSQL, dbBackup, 2, 3)
+        ' The dynamic cursor and optimistic locking allow Delete, AddNew and Update on this recordset.
+        rstbackupset.Open(strSQL, dbBackup, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
 
         If strFileToAdd Then
@@ -212,7 +211,7 @@ ErrHandler1:
         Else
             'first remove any items from table not in textbox collection
             Do While Not rstbackupset.EOF
-                blngMatch = True
+                bNoMatch = True
                 'only check rows for filenames
                 If TypeOfWildCard(rstbackupset.Fields("FileName").Value) = 1 Then
                     ' A kept row is recorded in newcol so the adding loop below can skip it. For
@@ -222,11 +221,11 @@ ErrHandler1:
                     For lngcounter = 0 To UBound(strFiles)
                         If rstbackupset.Fields("Filename").Value = strFiles(lngcounter) And Not newcol.Contains(lngcounter.ToString) Then
                             newcol.Add((rstbackupset.Fields("FileName").Value), (lngcounter.ToString), Nothing, Nothing)
-                            blngMatch = False
+                            bNoMatch = False
                             Exit For
                         End If
                     Next
-                    If blngMatch = True Then
+                    If bNoMatch = True Then
                         ' String not in collection so remove it from table
                         rstbackupset.Delete()
                     End If
@@ -304,10 +303,10 @@ ErrorHandler1:
 
 			Case 1 'processing wildcard files
 
-                Dim re0 As String
-                re0 = INIRead(gRBackupINI, "Exclusions", "WildcardFiles", "")
+                Dim strExisting As String
+                strExisting = INIRead(gRBackupINI, "Exclusions", "WildcardFiles", "")
 
-				If re0 <> "" Then
+				If strExisting <> "" Then
 					Dim resp As Integer
 					' There are already exclusions in the backup.ini file
 					resp = MsgBox("Wildcard File Exclusions already exist. Do you wish to replace them?", vbYesNo, "Replace?")
@@ -322,10 +321,10 @@ ErrorHandler1:
 				End If
 
 			Case 2 'processing wildcard folders
-                Dim re1 As String
-                re1 = INIRead(gRBackupINI, "Exclusions", "WildcardFolders", "")
+                Dim strExisting As String
+                strExisting = INIRead(gRBackupINI, "Exclusions", "WildcardFolders", "")
 
-				If re1 <> "" Then
+				If strExisting <> "" Then
 					Dim resp As Integer
 					' There are already exclusions in the backup.ini file
 					resp = MsgBox("Wildcard Folder Exclusions already exist. Do you wish to replace them?", vbYesNo, "Replace?")
@@ -340,10 +339,10 @@ ErrorHandler1:
 				End If
 
 			Case 3 'processing Virtual items
-                Dim re2 As String
-                re2 = INIRead(gRBackupINI, "Exclusions", "VirtualFolders", "")
+                Dim strExisting As String
+                strExisting = INIRead(gRBackupINI, "Exclusions", "VirtualFolders", "")
 
-				If re2 <> "" Then
+				If strExisting <> "" Then
 					Dim resp As Integer
 					' There are already exclusions in the backup.ini file
 					resp = MsgBox("Virtual Exclusions already exist. Do you wish to replace them?", vbYesNo, "Replace?")
@@ -403,7 +402,7 @@ ErrorHandler1:
         Dim lngcounter As Integer
         Dim lngcounter2 As Integer
         Dim lngUBound As Integer
-        Dim blngMatch As Boolean
+        Dim bNoMatch As Boolean
         Dim strFileToAdd As Boolean
         Dim newcol As Collection
         Dim resp As Integer
@@ -434,12 +433,12 @@ ErrorHandler1:
         dbBackup.Open()
 
         rstbackupset = New ADODB.Recordset
-        rstbackupset.CursorType = 2
-        rstbackupset.LockType = 3
+        rstbackupset.CursorType = ADODB.CursorTypeEnum.adOpenDynamic
+        rstbackupset.LockType = ADODB.LockTypeEnum.adLockOptimistic
 
         strSQL = "SELECT * FROM BackupSet WHERE SetNameID = " & setid & " AND FilePath = 'WILDCARDS'"
 
-        rstbackupset.Open(strSQL, dbBackup, 2, 3)
+        rstbackupset.Open(strSQL, dbBackup, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
 
         If strFileToAdd Then
@@ -453,17 +452,17 @@ ErrorHandler1:
         Else
             'first remove any items from table not in textbox collection
             Do While Not rstbackupset.EOF
-                blngMatch = True
+                bNoMatch = True
                 'only check rows for folders
                 If TypeOfWildCard(rstbackupset.Fields("FileName").Value) = 2 Then
                     For lngcounter = 0 To UBound(strFiles)
                         If rstbackupset.Fields("Filename").Value = strFiles(lngcounter) And Not newcol.Contains(lngcounter.ToString) Then
                             newcol.Add((rstbackupset.Fields("Filename").Value), (lngcounter.ToString), Nothing, Nothing)
-                            blngMatch = False
+                            bNoMatch = False
                             Exit For
                         End If
                     Next
-                    If blngMatch = True Then
+                    If bNoMatch = True Then
                         ' String not in collection so remove it from table
                         rstbackupset.Delete()
                     End If
@@ -543,7 +542,7 @@ ErrorHandler1:
         Dim lngcounter As Integer
         Dim lngcounter2 As Integer
         Dim lngUBound As Integer
-        Dim blngMatch As Boolean
+        Dim bNoMatch As Boolean
         Dim strFileToAdd As Boolean
         Dim newcol As Collection
         Dim resp As Integer
@@ -566,12 +565,12 @@ ErrorHandler1:
         dbBackup.Open()
 
         rstbackupset = New ADODB.Recordset
-        rstbackupset.CursorType = 2
-        rstbackupset.LockType = 3
+        rstbackupset.CursorType = ADODB.CursorTypeEnum.adOpenDynamic
+        rstbackupset.LockType = ADODB.LockTypeEnum.adLockOptimistic
 
         'delete all entries in table for this set that are for Virtual
         strSQL = "SELECT * FROM BackupSet WHERE SetNameID = " & setid & " AND FilePath = 'WILDCARDS'"
-        rstbackupset.Open(strSQL, dbBackup, 2, 3)
+        rstbackupset.Open(strSQL, dbBackup, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
        
         Do While Not rstbackupset.EOF

@@ -122,14 +122,13 @@ Partial Public Class frmUtility
     Public Function ReadINI(ByVal AppName As String, ByVal Keyname As String, ByVal filename As String) As String
         Dim Temp As String
         Temp = Space(255)
-        Dim RetVal As String = Temp
         Dim Mfile As String = ""
         ' The 255-space buffer limits the value to 254 characters. The empty default means a
         ' missing key reads as "".
         ReadINI = Strings.Left(Temp, GetPrivateProfileString(AppName, Keyname, Mfile, Temp, Len(Temp), filename))
     End Function
-    Public Function WriteINI(ByVal mizainz As String, ByVal Place As String, ByVal Toput As String, ByVal AppName As String)
-        Dim tim As Integer = WritePrivateProfileString(mizainz, Place, Toput, AppName)
+    Public Function WriteINI(ByVal AppName As String, ByVal Keyname As String, ByVal Value As String, ByVal filename As String)
+        WritePrivateProfileString(AppName, Keyname, Value, filename)
     End Function
     Private Function GetINI(ByVal sAppname As String, ByVal sKeyname As String) As String
         'Purpose: Read value under Key under Appname in the INI file (function returns empty string on error)
@@ -290,7 +289,7 @@ Partial Public Class frmUtility
         On Error GoTo PROC_ERR
         Dim intIndex As Integer
         Dim sValue As String
-        Dim bFailed As Boolean = False
+        Dim bSaved As Boolean = False
         Dim sQueueLimit As String
         Dim sWaitSeconds As String
         Dim sStoreNameChars As String
@@ -410,8 +409,8 @@ Partial Public Class frmUtility
                 txtQueueLimit.Focus()
                 ' On a range failure the function returns False at once. Every key written above
                 ' this point is already saved, and nothing below it is.
-                bFailed = False
-                Return bFailed
+                bSaved = False
+                Return bSaved
             End If
 
         End If
@@ -424,8 +423,8 @@ Partial Public Class frmUtility
             Else
                 MsgBox("Incorrect Value for 'SubfolderLimit' specified.", MsgBoxStyle.Critical)
                 txtSubfolderlimit.Focus()
-                bFailed = False
-                Return bFailed
+                bSaved = False
+                Return bSaved
             End If
 
         End If
@@ -437,8 +436,8 @@ Partial Public Class frmUtility
             Else
                 MsgBox("Incorrect Value for 'Timeout' specified.", MsgBoxStyle.Critical)
                 txtTimeout.Focus()
-                bFailed = False
-                Return bFailed
+                bSaved = False
+                Return bSaved
             End If
 
         End If
@@ -450,8 +449,8 @@ Partial Public Class frmUtility
             Else
                 MsgBox("Incorrect Value for 'StoreNameChars' specified.", MsgBoxStyle.Critical)
                 txtStoreNameChars.Focus()
-                bFailed = False
-                Return bFailed
+                bSaved = False
+                Return bSaved
             End If
 
         End If
@@ -462,8 +461,8 @@ Partial Public Class frmUtility
             Else
                 MsgBox("Incorrect Value for 'RetainLogs' specified.", MsgBoxStyle.Critical)
                 txtRetainLogs.Focus()
-                bFailed = False
-                Return bFailed
+                bSaved = False
+                Return bSaved
             End If
 
         End If
@@ -485,8 +484,8 @@ Partial Public Class frmUtility
             Else
                 MsgBox("Incorrect Value for 'BitBackupFolderLimit' specified.", MsgBoxStyle.Critical)
                 txtBitBackupFolderLimit.Focus()
-                bFailed = False
-                Return bFailed
+                bSaved = False
+                Return bSaved
             End If
 
         End If
@@ -514,8 +513,8 @@ Partial Public Class frmUtility
             Else
                 MsgBox("Specify 'Menu Caption' for MenuLink", MsgBoxStyle.Critical)
                 txtProCaption.Focus()
-                bFailed = False
-                Return bFailed
+                bSaved = False
+                Return bSaved
             End If
 
         End If
@@ -653,15 +652,15 @@ Partial Public Class frmUtility
         End If
         ' True is reached only when every step passed. Validation failures and errors both return
         ' False.
-        bFailed = True
+        bSaved = True
 PROC_EXIT:
         On Error Resume Next
-        Return bFailed
+        Return bSaved
 PROC_ERR:
         StdError(Err.Number, Err.Description, Err.Source, "MideRia.SaveBackupOptions()")
         Resume PROC_EXIT
         Resume
-        Return bFailed
+        Return bSaved
 
     End Function
 

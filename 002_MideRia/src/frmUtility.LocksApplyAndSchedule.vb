@@ -351,24 +351,22 @@ Partial Public Class frmUtility
         Dim i As Integer
         Dim BackupType As Integer
         Dim encType As Integer
-        Dim gAdodbcn As ADODB.Connection
+        Dim adoConn As ADODB.Connection
         Dim rs As ADODB.Recordset
         Dim BackupPath As String
         Dim LockCode As String
         Dim setid As Integer
-        rs = New ADODB.Recordset
-        gAdodbcn = New ADODB.Connection
-        BackupPath = CStr(AppendBS(setdbpath)) & "backup.mdb"
+        BackupPath = AppendBS(setdbpath) & "backup.mdb"
         LockCode = GetLockCode()
-        gAdodbcn = New ADODB.Connection
+        adoConn = New ADODB.Connection
 
         rs = New ADODB.Recordset
-        gAdodbcn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BackupPath
-        gAdodbcn.Mode = 3
-        gAdodbcn.Open()
+        adoConn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & BackupPath
+        adoConn.Mode = ADODB.ConnectModeEnum.adModeReadWrite
+        adoConn.Open()
         rs.CursorType = ADODB.CursorTypeEnum.adOpenDynamic
         rs.LockType = ADODB.LockTypeEnum.adLockOptimistic
-        rs.Open("Select * From Preferences", gAdodbcn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+        rs.Open("Select * From Preferences", adoConn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         ' Pads the code with "0" to exactly 27 characters. GetLockCode fills only positions 1
         ' to 19, so positions 20 to 27 keep whatever strlock already held or get "0". For
         ' example, a 19-character code gains eight "0"s. A code already 27 or longer is left
@@ -416,9 +414,9 @@ Partial Public Class frmUtility
         ' The recordset and connection are released before the set, options and schedule are
         ' saved.
         rs.Close()
-        gAdodbcn.Close()
+        adoConn.Close()
         rs = Nothing
-        gAdodbcn = Nothing
+        adoConn = Nothing
         setid = GetSetID()
 
         ' Backup type codes are 1 for rbIncre, 2 for rbdiff, 3 for rbFull and 4 for rbBit.
@@ -464,7 +462,7 @@ Partial Public Class frmUtility
 exit_handler:
         On Error Resume Next
         rs.Close()
-        gAdodbcn.Close()
+        adoConn.Close()
         Exit Function
 error_handler:
         ' After the message, control leaves through exit_handler, so ApplyChanges returns its

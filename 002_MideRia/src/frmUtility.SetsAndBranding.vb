@@ -11,7 +11,7 @@ Partial Public Class frmUtility
 	Inherits System.Windows.Forms.Form
 	Public Function GetSetID() As String
 		On Error GoTo ErrorHandler
-		Dim lngRecsAffected As Integer
+		Dim intSelIndex As Integer
 		Dim cnBackup As New ADODB.Connection
 		Dim rsSetNames As ADODB.Recordset
 		Dim curcbsel As String
@@ -25,8 +25,8 @@ Partial Public Class frmUtility
 		
 		rsSetNames = cnBackup.Execute("SELECT * FROM Setnames ORDER BY SetNames.ID")
 		
-		lngRecsAffected = cmbBackupSet.SelectedIndex
-		curcbsel = cmbBackupSet.Items(lngRecsAffected)
+		intSelIndex = cmbBackupSet.SelectedIndex
+		curcbsel = cmbBackupSet.Items(intSelIndex)
 		
 		' Matches by display name over every row. With duplicate names the highest ID wins,
 		' because rows come in ID order; with no match the return value is left unset.
@@ -553,7 +553,7 @@ ErrorHandler:
 		shinfo.szTypeName = New String(Chr(0), 80)
 		
 		strIconLoc = path
-		hImgSmall = SHGetFileInfo(strIconLoc, 0, shinfo, Marshal.SizeOf(shinfo), 257)
+		hImgSmall = SHGetFileInfo(strIconLoc, 0, shinfo, Marshal.SizeOf(shinfo), SHGFI_ICON Or SHGFI_SMALLICON)
 		
 		fico = System.Drawing.Icon.FromHandle(shinfo.hIcon)
 		
