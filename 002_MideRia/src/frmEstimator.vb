@@ -107,7 +107,7 @@ Public Class frmEstimator
 
         Const WaitOnReturn = True
 
-        Const vntOutput = -1
+        Const NoTimeout = -1
 
 
         strIconExe = AppendBS(EstimatorDirPath) & "Estimator.exe"
@@ -129,7 +129,7 @@ Public Class frmEstimator
 
         ' Waits with no timeout (-1) until the program exits, so this form stays blocked
         ' meanwhile.
-        Shell(cmdLine, wdwNormal, WaitOnReturn, vntOutput)
+        Shell(cmdLine, wdwNormal, WaitOnReturn, NoTimeout)
 
     End Sub
 
@@ -141,7 +141,7 @@ Public Class frmEstimator
 
         Const WaitOnReturn = True
 
-        Const vntOutput = -1
+        Const NoTimeout = -1
 
         
         strEstimatorExe = AppendBS(EstimatorDirPath) & "Estimator.exe"
@@ -151,7 +151,7 @@ Public Class frmEstimator
 
         ' Blocks until the estimator closes, so options saved in edit mode are already on disk
         ' before a build.
-        Shell(cmdLine, wdwNormal, WaitOnReturn, vntOutput)
+        Shell(cmdLine, wdwNormal, WaitOnReturn, NoTimeout)
     End Sub
 
 

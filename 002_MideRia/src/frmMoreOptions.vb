@@ -6,7 +6,7 @@ Public Class frmMoreOptions
 
     Dim gRbackupReg As String
     Const REG_FILE_NAME = "rbackup.reg"
-    Dim configfile As String
+    Dim settingsSection As String
     Dim bLoading As Boolean
 
     Private Declare Unicode Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringW" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
@@ -15,9 +15,9 @@ Public Class frmMoreOptions
     Private Sub frmMoreOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         On Error Resume Next
-        Dim defaultValue As Double
-        Dim m_temp As String
-        Dim maxvalue As String
+        Dim sizeInGB As Double
+        Dim storedValue As String
+        Dim quotedDefault As String
         Dim path As String
         Dim regValue As String
 
@@ -28,38 +28,38 @@ Public Class frmMoreOptions
 
         ' This registry-style path is only the section name inside the settings file. Load and
         ' save must use the same text.
-        configfile = "HKEY_LOCAL_MACHINE\SOFTWARE\FennoVik, Inc.\Remote Backup\Settings"
+        settingsSection = "HKEY_LOCAL_MACHINE\SOFTWARE\FennoVik, Inc.\Remote Backup\Settings"
 
         'READ MAXFILESIZE FROM REGISTRY:
 
-        maxvalue = Chr(34) & "0" & Chr(34) 'range is 0 - infinity
-        m_temp = INIRead(gRbackupReg, configfile, "MaxFileSizeLimit", "0")
+        quotedDefault = Chr(34) & "0" & Chr(34) 'range is 0 - infinity
+        storedValue = INIRead(gRbackupReg, settingsSection, "MaxFileSizeLimit", "0")
 
-        If m_temp <> "" Then
+        If storedValue <> "" Then
             ' A stored limit of "0" means unlimited, quoted or not. Values up to 1024 are shown as
             ' MB. Larger ones are shown as GB, so 2048 becomes "2.00" GB and 1536 becomes "1.50"
             ' GB; 1500 shows all its decimals, "1.46484375" GB, so Save writes 1500 back.
-            If (m_temp = "0" Or m_temp = maxvalue) Then
+            If (storedValue = "0" Or storedValue = quotedDefault) Then
                 optUnlimited.Checked = True
                 optMaxFileSize.Checked = False
                 txtMaxFileSize.Text = ""
                 txtMaxFileSize.Enabled = False
                 cmbMBGB.Enabled = False
 
-            ElseIf Val(m_temp) > 0 Then
+            ElseIf Val(storedValue) > 0 Then
 
                 optUnlimited.Checked = False
                 optMaxFileSize.Checked = True
                 txtMaxFileSize.Enabled = True
                 cmbMBGB.Enabled = True
 
-                If ((Val(m_temp) <= 1024) And (Val((m_temp > 0)) = True)) Then
-                    txtMaxFileSize.Text = Val(m_temp)
+                If ((Val(storedValue) <= 1024) And (Val((storedValue > 0)) = True)) Then
+                    txtMaxFileSize.Text = Val(storedValue)
                     cmbMBGB.SelectedIndex = 0
                 Else
-                    defaultValue = CDbl(m_temp)
-                    defaultValue = defaultValue / 1024
-                    txtMaxFileSize.Text = Format(defaultValue, "##.00########")
+                    sizeInGB = CDbl(storedValue)
+                    sizeInGB = sizeInGB / 1024
+                    txtMaxFileSize.Text = Format(sizeInGB, "##.00########")
                     cmbMBGB.SelectedIndex = 1
                 End If
             End If
@@ -72,22 +72,22 @@ Public Class frmMoreOptions
         End If
 
         'READING FREESPACE THRESHOLD VALUE FROM REGISTRY.
-        maxvalue = Chr(34) & "300" & Chr(34) '300 by default
-        m_temp = INIRead(gRbackupReg, configfile, "FreeSpaceThreshold", "300")
+        quotedDefault = Chr(34) & "300" & Chr(34) '300 by default
+        storedValue = INIRead(gRbackupReg, settingsSection, "FreeSpaceThreshold", "300")
 
-        If m_temp <> "" Then
+        If storedValue <> "" Then
             ' The default threshold of 300 MB is accepted quoted or bare and is always shown in
             ' MB.
-            If (m_temp = "300" Or m_temp = maxvalue) Then
+            If (storedValue = "300" Or storedValue = quotedDefault) Then
                 txtFreeSpace.Text = "300"
                 cmbFreeSpaceMBGB.SelectedIndex = 0
-            ElseIf ((Val(m_temp) <= 1024) And (Val((m_temp > 0)) = True)) Then
-                txtFreeSpace.Text = Val(m_temp)
+            ElseIf ((Val(storedValue) <= 1024) And (Val((storedValue > 0)) = True)) Then
+                txtFreeSpace.Text = Val(storedValue)
                 cmbFreeSpaceMBGB.SelectedIndex = 0
             Else
-                defaultValue = CDbl(m_temp)
-                defaultValue = defaultValue / 1024
-                txtFreeSpace.Text = Format(defaultValue, "##.00########")
+                sizeInGB = CDbl(storedValue)
+                sizeInGB = sizeInGB / 1024
+                txtFreeSpace.Text = Format(sizeInGB, "##.00########")
                 cmbFreeSpaceMBGB.SelectedIndex = 1
             End If
         Else
@@ -96,14 +96,14 @@ Public Class frmMoreOptions
         End If
 
         'READ PAUSE MODE FROM REGISTRY:
-        maxvalue = Chr(34) & "False" & Chr(34)
+        quotedDefault = Chr(34) & "False" & Chr(34)
 
-        m_temp = INIRead(gRbackupReg, configfile, "PauseMode", "False")
-        If m_temp <> "" Then
+        storedValue = INIRead(gRbackupReg, settingsSection, "PauseMode", "False")
+        If storedValue <> "" Then
             ' Any value other than "True" selects False.
-            If m_temp = "True" Then
+            If storedValue = "True" Then
                 cmbPauseMode.SelectedIndex = 0
-            ElseIf m_temp = "False" Then
+            ElseIf storedValue = "False" Then
                 cmbPauseMode.SelectedIndex = 1
             Else
                 cmbPauseMode.SelectedIndex = 1
@@ -114,13 +114,13 @@ Public Class frmMoreOptions
 
         'READ EVENT LOGS FROM REGISTRY:
 
-        maxvalue = Chr(34) & "False" & Chr(34)
-        m_temp = INIRead(gRbackupReg, configfile, "WriteEventLogs", "False")
+        quotedDefault = Chr(34) & "False" & Chr(34)
+        storedValue = INIRead(gRbackupReg, settingsSection, "WriteEventLogs", "False")
 
-        If m_temp <> "" Then
-            If m_temp = "True" Then
+        If storedValue <> "" Then
+            If storedValue = "True" Then
                 cmbEventLog.SelectedIndex = 0
-            ElseIf m_temp = "False" Then
+            ElseIf storedValue = "False" Then
                 cmbEventLog.SelectedIndex = 1
             Else
                 cmbEventLog.SelectedIndex = 1
@@ -130,14 +130,14 @@ Public Class frmMoreOptions
         End If
 
         'LOCAL BACKUP AND PATH:
-        m_temp = INIRead(gRbackupReg, configfile, "LocalTransfer", "False")
+        storedValue = INIRead(gRbackupReg, settingsSection, "LocalTransfer", "False")
 
-        If m_temp <> "" Then
+        If storedValue <> "" Then
 
-            If m_temp = "True" Then
+            If storedValue = "True" Then
                 chkLocalBackup.Checked = True
                 'READ THE LOCAL BACKUP PATH:
-                path = INIRead(gRbackupReg, configfile, "LocalTransferPath", "")
+                path = INIRead(gRbackupReg, settingsSection, "LocalTransferPath", "")
 
                 ' LocalTransfer set to True with no stored path loads as disabled. Saving then
                 ' writes False.
@@ -163,7 +163,7 @@ Public Class frmMoreOptions
 
         ' The default is not one of the cases below, so a missing key falls to Case Else and
         ' selects English US.
-        regValue = INIRead(gRbackupReg, configfile, "Culture", "Engligh US")
+        regValue = INIRead(gRbackupReg, settingsSection, "Culture", "Engligh US")
         If regValue <> "" Then
 
             Select Case regValue
@@ -243,14 +243,14 @@ Public Class frmMoreOptions
         Dim writeValue As String
         Dim path As String
 
-        configfile = "HKEY_LOCAL_MACHINE\SOFTWARE\FennoVik, Inc.\Remote Backup\Settings"
+        settingsSection = "HKEY_LOCAL_MACHINE\SOFTWARE\FennoVik, Inc.\Remote Backup\Settings"
 
         'MAXFILESIZE:
         If optUnlimited.Checked = True Then
             writeValue = "0"
             ' Each key is written as soon as it is ready. An invalid entry further down exits with
             ' the earlier keys already saved and the dialog still open.
-            INIWrite(gRbackupReg, configfile, Chr(34) & "MaxFileSizeLimit" & Chr(34), Chr(34) & writeValue & Chr(34))
+            INIWrite(gRbackupReg, settingsSection, Chr(34) & "MaxFileSizeLimit" & Chr(34), Chr(34) & writeValue & Chr(34))
         Else
             If (txtMaxFileSize.Text = "" Or IsNumeric(txtMaxFileSize.Text) = False) Then
                 MsgBox("Invalid Entry in Max FileSize Limit.")
@@ -259,12 +259,12 @@ Public Class frmMoreOptions
             index = cmbMBGB.SelectedIndex
             Select Case index
                 Case 0  'MB
-                    writeValue = CStr(txtMaxFileSize.Text)
+                    writeValue = txtMaxFileSize.Text
                 Case 1  'convert GB to MB
                     ' Values are always stored in MB. For example, 1.5 GB is saved as "1536".
                     writeValue = CStr(CDbl(txtMaxFileSize.Text) * 1024)
             End Select
-            INIWrite(gRbackupReg, configfile, Chr(34) & "MaxFileSizeLimit" & Chr(34), Chr(34) & writeValue & Chr(34))
+            INIWrite(gRbackupReg, settingsSection, Chr(34) & "MaxFileSizeLimit" & Chr(34), Chr(34) & writeValue & Chr(34))
         End If
 
         'FREE SPACE THRESHOLD:
@@ -275,11 +275,11 @@ Public Class frmMoreOptions
         index = cmbFreeSpaceMBGB.SelectedIndex
         Select Case index
             Case 0  'MB
-                writeValue = CStr(txtFreeSpace.Text)
+                writeValue = txtFreeSpace.Text
             Case 1  'convert GB to MB
                 writeValue = CStr(CDbl(txtFreeSpace.Text) * 1024)
         End Select
-        INIWrite(gRbackupReg, configfile, Chr(34) & "FreeSpaceThreshold" & Chr(34), Chr(34) & writeValue & Chr(34))
+        INIWrite(gRbackupReg, settingsSection, Chr(34) & "FreeSpaceThreshold" & Chr(34), Chr(34) & writeValue & Chr(34))
 
         index = cmbPauseMode.SelectedIndex
         Select Case index
@@ -288,7 +288,7 @@ Public Class frmMoreOptions
             Case 1  'disable pausemode
                 writeValue = "False"
         End Select
-        INIWrite(gRbackupReg, configfile, Chr(34) & "PauseMode" & Chr(34), Chr(34) & writeValue & Chr(34))
+        INIWrite(gRbackupReg, settingsSection, Chr(34) & "PauseMode" & Chr(34), Chr(34) & writeValue & Chr(34))
 
         'EVENT LOG:
         index = cmbEventLog.SelectedIndex
@@ -298,7 +298,7 @@ Public Class frmMoreOptions
             Case 1
                 writeValue = "False"
         End Select
-        INIWrite(gRbackupReg, configfile, Chr(34) & "WriteEventLogs" & Chr(34), Chr(34) & writeValue & Chr(34))
+        INIWrite(gRbackupReg, settingsSection, Chr(34) & "WriteEventLogs" & Chr(34), Chr(34) & writeValue & Chr(34))
 
         If chkLocalBackup.Checked = True Then
             path = txtLocalBackupPath.Text
@@ -309,21 +309,21 @@ Public Class frmMoreOptions
             End If
 
             writeValue = "True"
-            INIWrite(gRbackupReg, configfile, Chr(34) & "LocalTransfer" & Chr(34), Chr(34) & writeValue & Chr(34))
+            INIWrite(gRbackupReg, settingsSection, Chr(34) & "LocalTransfer" & Chr(34), Chr(34) & writeValue & Chr(34))
 
             writeValue = path
-            INIWrite(gRbackupReg, configfile, Chr(34) & "LocalTransferPath" & Chr(34), Chr(34) & writeValue & Chr(34))
+            INIWrite(gRbackupReg, settingsSection, Chr(34) & "LocalTransferPath" & Chr(34), Chr(34) & writeValue & Chr(34))
 
 
         Else
 
             writeValue = "False"
-            INIWrite(gRbackupReg, configfile, Chr(34) & "LocalTransfer" & Chr(34), Chr(34) & writeValue & Chr(34))
+            INIWrite(gRbackupReg, settingsSection, Chr(34) & "LocalTransfer" & Chr(34), Chr(34) & writeValue & Chr(34))
 
             ' Disabling local backup also blanks the stored path, so turning it back on needs a
             ' new path.
             writeValue = ""
-            INIWrite(gRbackupReg, configfile, Chr(34) & "LocalTransferPath" & Chr(34), Chr(34) & writeValue & Chr(34))
+            INIWrite(gRbackupReg, settingsSection, Chr(34) & "LocalTransferPath" & Chr(34), Chr(34) & writeValue & Chr(34))
 
         End If
 
@@ -348,7 +348,7 @@ Public Class frmMoreOptions
                 writeValue = "Italian"
         End Select
 
-        INIWrite(gRbackupReg, configfile, Chr(34) & "Culture" & Chr(34), Chr(34) & writeValue & Chr(34))
+        INIWrite(gRbackupReg, settingsSection, Chr(34) & "Culture" & Chr(34), Chr(34) & writeValue & Chr(34))
 
         Me.Close()
 
