@@ -60,7 +60,7 @@ Public Class frmAgents
         On Error Resume Next
         Dim ok As Boolean
         Dim pZipFilename, pIconPath, pDefaultIconPath As String
-        Dim err As XceedZipLib.xcdError
+        Dim ZipError As XceedZipLib.xcdError
 
         If txtIP.Text = "" Then
             MsgBox("Invalid Server IP. Please specify LANRERO Server's IP Address or Domain Name.", MsgBoxStyle.OkOnly, "Validate Entries")
@@ -123,7 +123,7 @@ Public Class frmAgents
             If MsgBox("Destination file already exists. Do you wish to replace this existing file?", MsgBoxStyle.YesNo, "Replace File?") = MsgBoxResult.Yes Then
                 System.IO.File.Delete(pZipFilename)
                 If System.IO.File.Exists(pZipFilename) Then
-                    MsgBox(Microsoft.VisualBasic.Err.Description, MsgBoxStyle.OkOnly, "Replace File?")
+                    MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Replace File?")
                     Exit Sub
                 End If
             Else
@@ -182,19 +182,19 @@ Public Class frmAgents
         newXceedZip.SfxInstallMode = True
 
         Cursor.Current = Cursors.WaitCursor
-        Microsoft.VisualBasic.Err.Clear()
-        err = newXceedZip.Zip()
+        Err.Clear()
+        ZipError = newXceedZip.Zip()
         Cursor.Current = Cursors.Default
 
-        If Microsoft.VisualBasic.Err.Number <> 0 Then
-            MsgBox(Microsoft.VisualBasic.Err.Description)
-        ElseIf err = 0 Then
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description)
+        ElseIf ZipError = XceedZipLib.xcdError.xerSuccess Then
             ' After a successful build the file is removed, so the next Load falls back to
             ' Globals.RBSURL and Globals.RBSPORT. After a failure it stays.
             If System.IO.File.Exists(configfile) Then System.IO.File.Delete(configfile)
             MsgBox("Web Restore Agent Executable created successfully.")
         Else
-            MsgBox(newXceedZip.GetErrorDescription(newXceedZip.xvtError, err))
+            MsgBox(newXceedZip.GetErrorDescription(XceedZipLib.xcdValueType.xvtError, ZipError))
         End If
 
     End Sub
@@ -247,7 +247,7 @@ Public Class frmAgents
 
         Dim ok As Boolean
         Dim pZipFilename, pIconPath, pDefaultIconPath As String
-        Dim err As XceedZipLib.xcdError
+        Dim ZipError As XceedZipLib.xcdError
 
 
         If DREXEName.Text = "" Then
@@ -286,7 +286,7 @@ Public Class frmAgents
             If MsgBox("Destination file already exists. Do you wish to replace this existing file?", MsgBoxStyle.YesNo, "Replace File?") = MsgBoxResult.Yes Then
                 System.IO.File.Delete(pZipFilename)
                 If System.IO.File.Exists(pZipFilename) Then
-                    MsgBox(Microsoft.VisualBasic.Err.Description, MsgBoxStyle.OkOnly, "Replace File?")
+                    MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Replace File?")
                     Exit Sub
                 End If
             Else
@@ -334,16 +334,16 @@ Public Class frmAgents
         newXceedZip.SfxInstallMode = True
 
         Cursor.Current = Cursors.WaitCursor
-        Microsoft.VisualBasic.Err.Clear()
-        err = newXceedZip.Zip()
+        Err.Clear()
+        ZipError = newXceedZip.Zip()
         Cursor.Current = Cursors.Default
 
-        If Microsoft.VisualBasic.Err.Number <> 0 Then
-            MsgBox(Microsoft.VisualBasic.Err.Description)
-        ElseIf err = 0 Then
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description)
+        ElseIf ZipError = XceedZipLib.xcdError.xerSuccess Then
             MsgBox("Disk Restore Agent Executable created successfully.")
         Else
-            MsgBox(newXceedZip.GetErrorDescription(newXceedZip.xvtError, err))
+            MsgBox(newXceedZip.GetErrorDescription(XceedZipLib.xcdValueType.xvtError, ZipError))
         End If
 
     End Sub

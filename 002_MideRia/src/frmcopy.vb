@@ -343,7 +343,7 @@ PROC_ERR:
 
                 objZip.SfxClearMessages()
                 objZip.SfxClearButtons()
-                objZip.SfxExistingFileBehavior = XceedZipLib.xcdSfxExistingFileBehavior.xcdSfxOverwrite
+                objZip.SfxExistingFileBehavior = XceedZipLib.xcdSfxExistingFileBehavior.xseOverwrite
                 objZip.SfxBinaryModule = frmUtility.AppendBS(Application.StartupPath) & "xcdsfx32.bin"
 
                 objZip.ProcessSubfolders = True
@@ -382,7 +382,7 @@ PROC_ERR:
                 Else
                     exeFailed = True
                     Cursor.Current = Cursors.Default
-                    MsgBox(objZip.GetErrorDescription(CInt(CObj(objZip).xvtError), objErr), MsgBoxStyle.SystemModal)
+                    MsgBox(objZip.GetErrorDescription(xcdValueType.xvtError, objErr), MsgBoxStyle.SystemModal)
                 End If
 
             End If

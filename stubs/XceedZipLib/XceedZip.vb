@@ -24,7 +24,6 @@ Namespace XceedZipLib
 
     Public Enum xcdSfxExistingFileBehavior
         xseOverwrite = 0
-        xcdSfxOverwrite = xseOverwrite
     End Enum
 
     Public Class XceedZip
@@ -39,12 +38,6 @@ Namespace XceedZipLib
         Public Property SfxDefaultUnzipToFolder As String = ""
         Public Property SfxInstallMode As Boolean = False
         Public Property SfxExistingFileBehavior As xcdSfxExistingFileBehavior
-
-        Public ReadOnly Property xvtError As xcdValueType
-            Get
-                Return xcdValueType.xvtError
-            End Get
-        End Property
 
         Public Function License(ByVal key As String) As Boolean
             Return False
