@@ -27,8 +27,6 @@ Public Class frmScheduler
 	
 	
 	Private Sub cmdok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
-		Dim Password As New Compatibility.VB6.FixedLengthString(255)
-		Dim EncDESbytes(255) As Byte
 		
 		bChanged = True
 		strUserName = txtUsername.Text

@@ -30,7 +30,6 @@ Partial Public Class frmUtility
         Dim strPath As String
         Dim strSQL As String
         Dim strvalue As String
-        Dim strFilename As String
         Dim strFileList As String
         Dim strWildFolderList As String
         Dim strVirFolder As String
@@ -154,16 +153,13 @@ ErrHandler1:
         Dim strPath As String
         Dim rstbackupset As ADODB.Recordset
         Dim strSQL As String
-        Dim strvalue As String
         Dim strFiles() As String
         Dim lngcounter As Integer
         Dim lngcounter2 As Integer
-        Dim lngUBound As Integer
         Dim bNoMatch As Boolean
         Dim strFileToAdd As Boolean
         Dim newcol As Collection
         Dim resp As Integer
-        Dim strOutmsg As String
         Dim strmsg As String
 
         dbBackup = New ADODB.Connection
@@ -397,18 +393,14 @@ ErrorHandler1:
         Dim strPath As String
         Dim rstbackupset As ADODB.Recordset
         Dim strSQL As String
-        Dim strvalue As String
         Dim strFiles() As String
         Dim lngcounter As Integer
         Dim lngcounter2 As Integer
-        Dim lngUBound As Integer
         Dim bNoMatch As Boolean
         Dim strFileToAdd As Boolean
         Dim newcol As Collection
         Dim resp As Integer
-        Dim strOutmsg As String
         Dim strmsg As String
-        Dim strWildFolders As String
 
         dbBackup = New ADODB.Connection
         newcol = New Collection
@@ -537,18 +529,10 @@ ErrorHandler1:
         Dim strPath As String
         Dim rstbackupset As ADODB.Recordset
         Dim strSQL As String
-        Dim strvalue As String
-        Dim strFiles() As String
         Dim lngcounter As Integer
-        Dim lngcounter2 As Integer
-        Dim lngUBound As Integer
-        Dim bNoMatch As Boolean
-        Dim strFileToAdd As Boolean
         Dim newcol As Collection
         Dim resp As Integer
-        Dim strOutmsg As String
         Dim strmsg As String
-        Dim strWildFolders As String
         Dim strValues As String
 
         dbBackup = New ADODB.Connection
@@ -691,7 +675,6 @@ ErrorHandler1:
     Private Sub btnDefault2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDefault2.Click
         On Error Resume Next
         Dim intIndex As Integer
-        Dim strSQL As String
         Dim dblMaxsizeK As Double
         Dim strvalue As String
 

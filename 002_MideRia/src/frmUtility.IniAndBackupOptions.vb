@@ -666,10 +666,8 @@ PROC_ERR:
 
     Private Function SetAutoRun(ByVal value As Boolean)
         On Error GoTo PROC_ERR
-        Dim strSQL As String
         Dim rstSet As ADODB.Recordset
         Dim conSQLConn As ADODB.Connection
-        Dim strProviderString As String
         Dim strDatabasePath As String
 
         'Database Path
@@ -713,10 +711,8 @@ PROC_ERR:
 
     Private Function GetAutoRun(ByVal value As Boolean) As Boolean
         On Error GoTo PROC_ERR
-        Dim strSQL As String
         Dim rstSet As ADODB.Recordset
         Dim conSQLConn As ADODB.Connection
-        Dim strProviderString As String
         Dim strDatabasePath As String
 
         'Database Path
@@ -757,7 +753,6 @@ PROC_ERR:
 
     Private Sub btnSaveSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveSet.Click
         Dim SetID As Integer
-        Dim currentIndex As Integer
         Dim intType As Integer
 
         SetID = GetSetID()

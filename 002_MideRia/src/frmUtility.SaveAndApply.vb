@@ -74,7 +74,6 @@ Partial Public Class frmUtility
         End If
 
         nIndex = cmbAccountGroup.SelectedIndex
-        Dim bResult As Boolean
         Dim sItem As String = CStr(cmbAccountGroup.SelectedItem)
 
         ' The loop stops at UBound - 1, so the last element of strAccountArr is never tested. The
@@ -370,8 +369,8 @@ CodeErr:
 
         ' Only a thread in exactly the Running state is aborted; one that is sleeping or waiting
         ' is left alone.
-        If t.ThreadState = Threading.ThreadState.Running Then
-          t.Abort()
+        If thrLoadExtensions.ThreadState = Threading.ThreadState.Running Then
+          thrLoadExtensions.Abort()
         End If
 
         Me.Close()
@@ -391,7 +390,6 @@ CodeErr:
         On Error GoTo CodeErr
         'UPGRADE_NOTE: dbEngine was upgraded to dbEngine_Renamed. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A9E4979A-37FA-4718-9994-97DD76ED70A7"'
         Dim dbEngine_Renamed As DAO.DBEngine
-        Dim sTempPath As String
         Dim sRepFile As String
         Dim sRepBack As String
 

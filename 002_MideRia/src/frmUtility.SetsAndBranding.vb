@@ -59,7 +59,6 @@ ErrorHandler:
 		Dim rsRecSet As DAO.Recordset
 		On Error GoTo ErrorHandler
 		Dim lngID As Integer
-		Dim Idx As Integer
 		
 		strPathWithDB = AppendBS(setdbpath) & "backup.mdb"
 		WB = New DAO.DBEngine
@@ -204,7 +203,6 @@ ErrorHandler:
 		Dim rsRecSet As DAO.Recordset
 		On Error GoTo ErrorHandler
 		Dim strSetName As String
-		Dim ans As Integer
 		Dim cntCatalogEntries, cntBackupSetEnts As Double
 		Dim strMSGBoxQuestion As String
 		Dim strSql As String
@@ -333,13 +331,10 @@ ErrorHandler:
 	Private Sub LoadGraphics()
 		On Error GoTo ErrorHandler
 		
-		Dim file As String
 		Dim strRCap As String
 		Dim strPrintCap As String
 		Dim strFileName As String
 		
-		Dim strRBSplash As String
-		Dim strRBAbout As String
 		
 		strsplash = AppendBS(setdbpath) & "rbsplash.bmp"
 		strabout = AppendBS(setdbpath) & "rbabout.bmp"
@@ -527,10 +522,8 @@ ErrorHandler:
 	Private Function CheckIcon(ByVal path As String, ByVal iconnumber As Integer) As Boolean
 		On Error GoTo ErrorHandler
 		
-		Dim bRes As Boolean = False
 		Dim strIconLoc As String
 		Dim rbsmall As Integer = 16
-		Dim rblarge As Integer = 32
 		Dim iHSize As Integer
 		Dim iWSize As Integer
 		Dim hImgSmall As IntPtr
