@@ -76,9 +76,9 @@ Partial Public Class frmUtility
     End Sub
 
     Private Function loadingcomplete() As Boolean
-        ' Only the exact Running state counts as still loading. Any other state of t, including a
-        ' thread that is blocked or sleeping, ends the wait.
-        If t.ThreadState = ThreadState.Running Then
+        ' Only the exact Running state counts as still loading. Any other state of
+        ' thrLoadExtensions, including a thread that is blocked or sleeping, ends the wait.
+        If thrLoadExtensions.ThreadState = ThreadState.Running Then
             loadingcomplete = False
         Else
             loadingcomplete = True
@@ -313,8 +313,8 @@ L2:
     End Sub
 
     Private Sub AutoTab_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles AutoTab.MouseHover
-        ' The wait cursor shows only while t is in the exact Running state.
-        If t.ThreadState = ThreadState.Running Then
+        ' The wait cursor shows only while thrLoadExtensions is in the exact Running state.
+        If thrLoadExtensions.ThreadState = ThreadState.Running Then
             Cursor.Current = Cursors.WaitCursor
 
         Else
@@ -323,7 +323,7 @@ L2:
     End Sub
 
     Private Sub AutoTab_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles AutoTab.GotFocus
-        If t.ThreadState = ThreadState.Running Then
+        If thrLoadExtensions.ThreadState = ThreadState.Running Then
             Cursor.Current = Cursors.WaitCursor
         Else
             Cursor.Current = Cursors.Default
@@ -412,9 +412,9 @@ L2:
         ' The loader thread is aborted only if it is still Running when the form closes. Closing
         ' does the same, so whichever event runs first stops it. Mono raises both at once when Load
         ' closes the dialog (account group mismatch), before the thread exists.
-        If t IsNot Nothing AndAlso t.ThreadState = ThreadState.Running Then
+        If thrLoadExtensions IsNot Nothing AndAlso thrLoadExtensions.ThreadState = ThreadState.Running Then
 
-            t.Abort()
+            thrLoadExtensions.Abort()
 
         End If
     End Sub
@@ -424,8 +424,8 @@ L2:
         ' validates every control before Closing and passes a failure in as e.Cancel (Windows checks
         ' only the focused control), so the close goes ahead as on Windows.
         e.Cancel = False
-        If t IsNot Nothing AndAlso t.ThreadState = ThreadState.Running Then
-            t.Abort()
+        If thrLoadExtensions IsNot Nothing AndAlso thrLoadExtensions.ThreadState = ThreadState.Running Then
+            thrLoadExtensions.Abort()
         End If
     End Sub
 
@@ -513,7 +513,7 @@ L2:
     End Sub
 
     Private Sub btnAddExclude_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddExclude.Click
-        Dim Name As String, Extension As String, strline As String, tLine As String
+        Dim Name As String, Extension As String, tLine As String
         Dim fname As String
         ' Both the name and the extension are required; when either is blank, nothing is written
         ' or listed.

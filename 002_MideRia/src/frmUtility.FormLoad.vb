@@ -330,8 +330,8 @@ CopyErr:
         ' LoadFileExtensions runs on its own thread once loading is done. The gEH handler does
         ' not cover errors on that thread. Because the thread is not marked as background, it
         ' keeps the process alive until it returns.
-        t = New Thread(AddressOf LoadFileExtensions)
-        t.Start()
+        thrLoadExtensions = New Thread(AddressOf LoadFileExtensions)
+        thrLoadExtensions.Start()
 
 
         Timer1.Enabled = True

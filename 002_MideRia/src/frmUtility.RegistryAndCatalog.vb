@@ -315,7 +315,6 @@ L1:
         Dim carrickRC As Integer
         Dim carrickHandle As Long
         Dim retCode As Long
-        Dim theKeySpaceLen As Long
         Dim theOutputBuffer As String
         Dim numberOfBlocks As Long
         Dim DecExtArray As String
@@ -436,8 +435,8 @@ L1:
         btnCopy.Enabled = True
         DBLoaded = False
 
-        If t.ThreadState = Threading.ThreadState.Running Then
-            t.Abort()
+        If thrLoadExtensions.ThreadState = Threading.ThreadState.Running Then
+            thrLoadExtensions.Abort()
         End If
         Me.Close()
     End Sub
@@ -454,7 +453,7 @@ L1:
         On Error GoTo L1
         Dim db As Connection
         Dim rs As Recordset
-        Dim sSource As String
+        Dim sErrDesc As String
 
         db = New Connection
         rs = New Recordset
@@ -471,8 +470,8 @@ L0:
         rs = Nothing
         Exit Function
 L1:
-        sSource = Err.Description & vbCrLf & " (SQL: " & sSQL & ")"
-        StdError(Err.Number, sSource, Err.Source, "MideRia.frmUtility.ADORecordset")
+        sErrDesc = Err.Description & vbCrLf & " (SQL: " & sSQL & ")"
+        StdError(Err.Number, sErrDesc, Err.Source, "MideRia.frmUtility.ADORecordset")
         Resume L0
         Resume
     End Function
@@ -483,7 +482,7 @@ L1:
 #Region "Load Combo Routine..."
     Public Sub LoadAccountCombo()
         On Error GoTo L1
-        Dim iCtr As Integer, lID As Integer, iCount As Integer
+        Dim iCtr As Integer, iCount As Integer
         Dim rs As Recordset
         Dim sSQL As String
         Dim sItem As String

@@ -77,7 +77,7 @@ Partial Public Class frmUtility
     ''' A thread other than the UI thread must not touch the form's controls directly; it has to go
     ''' through Invoke or BeginInvoke on the form.
     ''' </summary>
-    Public t As System.Threading.Thread
+    Public thrLoadExtensions As System.Threading.Thread
     Private Const NormalColor As Long = -2147483630
 
     ''' <summary>

@@ -218,7 +218,7 @@ PROC_ERR:
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        Dim exeResult, exeBool As Boolean, fullFilename As String
+        Dim exeResult, bReplaceConfirmed As Boolean, fullFilename As String
         Dim exeBuilt, exeFailed As Boolean
         ' A failing statement (a locked file that cannot be deleted, a zip setting) ends the run
         ' and is reported.
@@ -313,11 +313,11 @@ PROC_ERR:
                     ' The user is asked only once. After Yes, later editions overwrite their files
                     ' without asking. No stops the whole run, and editions already built stay on
                     ' disk.
-                    If Not exeBool Then
+                    If Not bReplaceConfirmed Then
                         If MsgBox("Destination file already exists. " & _
                                     "Do you wish to replace this existing file?", MsgBoxStyle.YesNo, _
                                     "Replace File?") = MsgBoxResult.Yes Then
-                            exeBool = True
+                            bReplaceConfirmed = True
                             Cursor.Current = Cursors.WaitCursor
                             File.Delete(exeDest)
                         Else

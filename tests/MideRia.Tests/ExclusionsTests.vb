@@ -109,7 +109,7 @@ Public Class ExclusionsTests
         Dim f = Install.OpenMain(lockCode:="")
         Dim prog = Path.Combine(Install.Home, "program")
         Try
-            f.t.Join()
+            f.thrLoadExtensions.Join()
             Sets.Show(f.lstListAll)
             Assert.Equal(9, f.lstListAll.Items.Count)
             Assert.Equal({".doc" & vbTab & "Word Document", ".dot" & vbTab & "Word Document", ".xls" & vbTab & "Excel Worksheet"}, f.lstInclude.Items.Cast(Of String)())

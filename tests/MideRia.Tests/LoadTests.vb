@@ -95,6 +95,6 @@ Public Class LoadTests
         Ui.Click(f, "btnCancel")
         Assert.True(f.IsDisposed)
         Assert.Equal("", f.txtURL.Text)
-        Assert.True(f.t.Join(5000))
+        Assert.True(f.thrLoadExtensions.Join(5000))
     End Sub
 End Class
