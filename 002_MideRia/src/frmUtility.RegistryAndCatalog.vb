@@ -456,8 +456,6 @@ L1:
         Dim sErrDesc As String
 
         db = New Connection
-        rs = New Recordset
-        db = New Connection
         db.Open(gDSName, gDBUser, gDBPass)
         rs = New Recordset
 
